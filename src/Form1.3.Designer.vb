@@ -1,0 +1,50 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PanelMenu As System.Windows.Forms.Panel
+    Friend WithEvents ButtonMenuSetup As System.Windows.Forms.Button
+    Friend WithEvents ButtonMenuHelp As System.Windows.Forms.Button
+    Friend WithEvents ButtonMenuFile As System.Windows.Forms.Button
+    Friend WithEvents ButtonMenuoptions As System.Windows.Forms.Button
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ContextMenuStripOptions As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Tiff2PDFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CheckBoxOverwriteFiles As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelTiffFormat As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents LabelErrors As System.Windows.Forms.Label
+    Friend WithEvents LabelFile As System.Windows.Forms.Label
+    Friend WithEvents LabelStatus As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents ButtonPage As System.Windows.Forms.Button
+    Friend WithEvents ButtonFileView As System.Windows.Forms.Button
+    Friend WithEvents ButtonPageNext As System.Windows.Forms.Button
+    Friend WithEvents ButtonPagePrevious As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ButtonClose As System.Windows.Forms.Button
+    Friend WithEvents OpenFileDialogView As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ButtonFileInfo As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OpenFileDialogBackup As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents InvisibleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NextPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
