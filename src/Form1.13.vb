@@ -6,7 +6,6 @@ Partial Public Class Form1
     'page arrays to store page ranges
 
     'artifacts used for options icons
-    Private f_bmp2 As Bitmap
 
 #End Region
 

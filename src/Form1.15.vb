@@ -9,14 +9,6 @@ Imports System.Runtime.InteropServices
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Public Declare Function GetDC Lib "user32" (ByVal hWnd As Integer) As Integer
-    Public Declare Function CreateCompatibleDC Lib "gdi32" (ByVal hdc As Integer) As Integer
-    Public Declare Function SelectObject Lib "gdi32" (ByVal hdc As Integer, ByVal hObject As Integer) As Integer
-    Public Declare Function DeleteDC Lib "gdi32" (ByVal hdc As Integer) As Integer
-    Public Declare Function DeleteObject Lib "GDI32.DLL" (ByVal hpal As Integer) As Integer
-    Public Declare Function ReleaseDC Lib "user32" (ByVal hWnd As Integer, ByVal hdc As Integer) As Integer
-    Public Declare Function CreateSolidBrush Lib "gdi32" (ByVal crColor As Integer) As IntPtr
-    Public Declare Function ExtFloodFill Lib "gdi32" (ByVal hDC As Integer, ByVal x As Integer, ByVal y As Integer, ByVal crColor As Integer, ByVal wFillType As Integer) As Integer
 
     Private Function convert_flood() As String
         Try

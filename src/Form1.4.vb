@@ -7,7 +7,6 @@ Partial Public Class Form1
 
 #Region " Class level variables "
 
-    Dim runningnumber_annotation As Integer
 
 #End Region
 

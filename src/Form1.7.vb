@@ -4,7 +4,6 @@ Imports Leadtools.Codecs
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim bits_min As Integer
 
     ''' <summary>
     ''' Converts one source file page by page. meth is "convert", "split" or "combine" and hides the

@@ -5,8 +5,6 @@ Imports System.Drawing.Printing
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim insertbmp As System.Drawing.Bitmap
-    Dim bmpdespeck As System.Drawing.Bitmap
 
     ' Function to analyse which options are checked for conversion, and proceed in convert_execute
     Function convert_analyse() As Boolean

@@ -1,0 +1,4 @@
+' Only the type of a ModuleAppend field: nothing creates it and no job reaches it.
+Public Class FormAppendDisplay
+    Inherits System.Windows.Forms.Form
+End Class

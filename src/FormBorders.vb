@@ -1,0 +1,3 @@
+Public Class FormBorders
+    Inherits System.Windows.Forms.Form
+End Class

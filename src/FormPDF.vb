@@ -1,0 +1,3 @@
+Public Class FormPDF
+    Inherits System.Windows.Forms.Form
+End Class

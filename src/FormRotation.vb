@@ -1,0 +1,3 @@
+Public Class FormRotation
+    Inherits System.Windows.Forms.Form
+End Class

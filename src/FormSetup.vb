@@ -1,0 +1,3 @@
+Public Class FormSetup
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class FormShift
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,65 @@
+' Stand-in for LEADTOOLS (not the real toolkit): colour-depth changes before saving or after
+' loading: 1-bit black and white, 4 and 8 bits with a palette (grey for grey sources), 24 bits.
+Namespace Leadtools
+
+    Friend Module Depth
+
+        Public Function IsGrey(palette As Color()) As Boolean
+            Return palette IsNot Nothing AndAlso Array.TrueForAll(palette, Function(c) c.R = c.G AndAlso c.G = c.B)
+        End Function
+
+        ''' <summary>A new bitmap of the given depth (0 keeps the depth), with the same resolution.</summary>
+        Public Function Convert(source As Bitmap, bits As Integer) As Bitmap
+            Dim sourceBits = Image.GetPixelFormatSize(source.PixelFormat)
+            If bits = 0 OrElse bits = sourceBits Then Return RasterImage.CopyOf(source)
+            Dim format As PixelFormat
+            Select Case bits
+                Case 1 : format = PixelFormat.Format1bppIndexed
+                Case 4 : format = PixelFormat.Format4bppIndexed
+                Case 8 : format = PixelFormat.Format8bppIndexed
+                Case 32 : format = PixelFormat.Format32bppArgb
+                Case Else : format = PixelFormat.Format24bppRgb
+            End Select
+            Dim target As New Bitmap(source.Width, source.Height, format)
+            target.SetResolution(source.HorizontalResolution, source.VerticalResolution)
+            Dim from As New PixelBuffer(source)
+            If bits <= 8 Then target.Palette = PaletteFor(target.Palette, bits, sourceBits <= 8 AndAlso IsGrey(from.Palette))
+            Dim into As New PixelBuffer(target)
+            For y = 0 To source.Height - 1
+                For x = 0 To source.Width - 1
+                    Dim c = from.GetColor(x, y)
+                    If bits = 1 Then
+                        into.SetValue(x, y, If(c.R * 0.299 + c.G * 0.587 + c.B * 0.114 >= 128, 1, 0))
+                    Else
+                        into.SetValue(x, y, into.ValueOf(c))
+                    End If
+                Next
+            Next
+            into.Commit()
+            Return target
+        End Function
+
+        Private Function PaletteFor(palette As ColorPalette, bits As Integer, grey As Boolean) As ColorPalette
+            Dim entries = palette.Entries
+            Dim count = 1 << bits
+            For i = 0 To count - 1
+                If bits = 1 OrElse grey Then
+                    Dim level = i * 255 \ (count - 1)
+                    entries(i) = Color.FromArgb(level, level, level)
+                ElseIf bits = 4 Then
+                    ' The 16 colours of the standard VGA palette.
+                    Dim high = If((i And 8) <> 0, 255, 128)
+                    entries(i) = If(i = 7, Color.FromArgb(192, 192, 192), If(i = 8, Color.FromArgb(128, 128, 128),
+                        Color.FromArgb(If((i And 1) <> 0, high, 0), If((i And 2) <> 0, high, 0), If((i And 4) <> 0, high, 0))))
+                ElseIf i < 216 Then
+                    entries(i) = Color.FromArgb((i \ 36) * 51, ((i \ 6) Mod 6) * 51, (i Mod 6) * 51)
+                Else
+                    Dim level = (i - 216) * 255 \ 39
+                    entries(i) = Color.FromArgb(level, level, level)
+                End If
+            Next
+            Return palette
+        End Function
+    End Module
+
+End Namespace
