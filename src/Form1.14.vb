@@ -353,7 +353,7 @@ Partial Public Class Form1
                 If filename.Length > 80 Then
                     Dim m As String
                     m = filename.Substring(Math.Max(filename.Length - 80, 0))
-                    m = m.Substring(m.IndexOf("\"))
+                    m = m.Substring(m.IndexOf(IO.Path.DirectorySeparatorChar))
                     LabelFile.Text = m + md
                 Else
                     LabelFile.Text = filename + md

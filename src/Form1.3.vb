@@ -657,7 +657,7 @@ Partial Public Class Form1
             ToolStripMenuItem4.Enabled = True
 
             ' A non-empty value here lets the subfolder checkbox trigger a rescan.
-            selectedfolder = FolderBrowserDialog1.SelectedPath + "\"
+            selectedfolder = FolderBrowserDialog1.SelectedPath + IO.Path.DirectorySeparatorChar
 
             TextBoxPageRange.Enabled = True
 

@@ -51,8 +51,8 @@ Partial Public Class Form1
             ' Runs after the recursive calls return, so the outermost call writes last and
             ' origfolder ends as the top folder passed in, with a trailing backslash.
             origfolder = dir
-            If Not origfolder.EndsWith("\") Then
-                origfolder = origfolder & "\"
+            If Not origfolder.EndsWith(IO.Path.DirectorySeparatorChar) Then
+                origfolder = origfolder & IO.Path.DirectorySeparatorChar
             End If
             ' run() overwrites this with nrFiles + 1.
             ToolStripProgressBar1.Maximum = nrFiles
@@ -203,8 +203,8 @@ Partial Public Class Form1
             If filenamearray(i) <> "" Then
                 ' Recomputed for every file so the branches below strip that file's own folder.
                 origfolder = Path.GetDirectoryName(filenamearray(i))
-                If Not origfolder.EndsWith("\") Then
-                    origfolder = origfolder & "\"
+                If Not origfolder.EndsWith(IO.Path.DirectorySeparatorChar) Then
+                    origfolder = origfolder & IO.Path.DirectorySeparatorChar
                 End If
                 ToolStripProgressBar1.Value = i + 1
                 ' Abort is only checked here, between files. Answering No clears the flag and the
@@ -362,7 +362,7 @@ Partial Public Class Form1
                                 temp = Path.GetDirectoryName(filenamearray(i))
 
                                 'Split the path at each backslash and create an array of the elements
-                                Dim folders() As String = temp.Split("\"c)
+                                Dim folders() As String = temp.Split(IO.Path.DirectorySeparatorChar)
 
                                 'Get the last element of the array - the lowest subfolder.
                                 Dim lastfolder As String = folders(folders.GetUpperBound(0))

@@ -68,7 +68,7 @@ Partial Public Class Form1
                     ' GetDirectoryName returns a drive root with its backslash already, so one is
                     ' added only when it is missing. Later code joins folder and file name
                     ' directly.
-                    If Not destfolder_orig.EndsWith("\") Then destfolder_orig += "\"
+                    If Not destfolder_orig.EndsWith(IO.Path.DirectorySeparatorChar) Then destfolder_orig += IO.Path.DirectorySeparatorChar
                     destfile_orig = Path.GetFileName(SaveFileDialog1.FileName)
                     lastsavefolder = destfolder_orig
                     'Check if output file is a PDF
@@ -101,7 +101,7 @@ Partial Public Class Form1
                     If frmCombine.Tag = "OK" Then
 
                         destfolder_orig = frmCombine.TextBoxFolder.Text
-                        If Not destfolder_orig.EndsWith("\") Then destfolder_orig += "\"
+                        If Not destfolder_orig.EndsWith(IO.Path.DirectorySeparatorChar) Then destfolder_orig += IO.Path.DirectorySeparatorChar
 
                         ' In batch combine, destfile_orig holds a full path, while in single
                         ' combine it holds only the file name.
@@ -186,7 +186,7 @@ Partial Public Class Form1
                         End If
 
                         destfolder_orig = Path.GetDirectoryName(SaveFileDialog1.FileName)
-                        If Not destfolder_orig.EndsWith("\") Then destfolder_orig += "\"
+                        If Not destfolder_orig.EndsWith(IO.Path.DirectorySeparatorChar) Then destfolder_orig += IO.Path.DirectorySeparatorChar
                         ' The dialog reopens in the chosen folder next time.
                         SaveFileDialog1.InitialDirectory = destfolder_orig
                         lastsavefolder = destfolder_orig
@@ -199,7 +199,7 @@ Partial Public Class Form1
                         FolderBrowserDialog2.SelectedPath = FolderBrowserDialog1.SelectedPath
                         If Not FolderBrowserDialog2.ShowDialog() = DialogResult.OK Then Exit Sub
                         destfolder_orig = FolderBrowserDialog2.SelectedPath
-                        If Not destfolder_orig.EndsWith("\") Then destfolder_orig += "\"
+                        If Not destfolder_orig.EndsWith(IO.Path.DirectorySeparatorChar) Then destfolder_orig += IO.Path.DirectorySeparatorChar
                         lastsavefolder = destfolder_orig
                         ' customextension is cleared for every multi-file convert run.
                         customextension = ""
@@ -224,7 +224,7 @@ Partial Public Class Form1
                     frmSplitSingle.TextBoxFilename.Text = OpenFileDialog1.FileName
                     If Not newextension = "" Then frmSplitSingle.TextBoxFilename.Text = Path.ChangeExtension(frmSplitSingle.TextBoxFilename.Text, newextension)
                     If Not destfolder_orig = "" Then
-                        If Not destfolder_orig.EndsWith("\") Then destfolder_orig += "\"
+                        If Not destfolder_orig.EndsWith(IO.Path.DirectorySeparatorChar) Then destfolder_orig += IO.Path.DirectorySeparatorChar
                         frmSplitSingle.TextBoxFilename.Text = destfolder_orig & Path.GetFileName(OpenFileDialog1.FileName)
                         If Not newextension = "" Then frmSplitSingle.TextBoxFilename.Text = Path.ChangeExtension(frmSplitSingle.TextBoxFilename.Text, newextension)
                     End If
@@ -271,7 +271,7 @@ Partial Public Class Form1
                         If Not checkfilecontinue Then Exit Sub
 
                         destfolder_orig = Path.GetDirectoryName(frmSplitSingle.TextBoxFilename.Text)
-                        If Not destfolder_orig.EndsWith("\") Then destfolder_orig += "\"
+                        If Not destfolder_orig.EndsWith(IO.Path.DirectorySeparatorChar) Then destfolder_orig += IO.Path.DirectorySeparatorChar
                         lastsavefolder = destfolder_orig
                     Else
                         Exit Sub
@@ -307,7 +307,7 @@ Partial Public Class Form1
                         End If
 
                         destfolder_orig = frmSplit.TextBoxFolder.Text
-                        If Not destfolder_orig.EndsWith("\") Then destfolder_orig += "\"
+                        If Not destfolder_orig.EndsWith(IO.Path.DirectorySeparatorChar) Then destfolder_orig += IO.Path.DirectorySeparatorChar
                         lastsavefolder = destfolder_orig
                     Else
                         Exit Sub

@@ -1,0 +1,85 @@
+Imports BitMiracle.LibTiff.Classic
+
+<Collection("Main window")>
+Public Class ConvertTests
+    Private ReadOnly form As CylaRix.Form1
+    Private ReadOnly folder As String = TiffFiles.NewFolder
+
+    Public Sub New(main As MainWindow)
+        form = main.Form
+        main.Reset()
+    End Sub
+
+    ''' <summary>A black bar on a white page, lower on each page, so pages can be told apart.</summary>
+    Private Shared Function Bar(page As Integer, x As Integer, y As Integer) As Color
+        Return If(y >= 10 + page * 20 And y < 20 + page * 20 And x < 100, Color.Black, Color.White)
+    End Function
+
+    Private Function Source(name As String, pages As Integer, bits As Integer) As String
+        Dim path = IO.Path.Combine(folder, name)
+        TiffFiles.Write(path, pages, 160, 80, bits, AddressOf Bar)
+        Return path
+    End Function
+
+    <Fact>
+    Public Sub ConvertWritesEveryPageInTheChosenCompressionAndDepth()
+        form.ComboBoxGraphicsFormat.SelectedIndex = 1
+        form.ComboBoxTiffCompression.SelectedIndex = 3
+        form.ComboBoxColorDepth.SelectedIndex = 1
+        Dim output = IO.Path.Combine(folder, "out.tif")
+        Assert.True(form.convert(Source("in.tif", 3, 24), output, "convert"))
+        Dim pages = TiffFiles.Read(output)
+        Assert.Equal(3, pages.Count)
+        Assert.All(pages, Sub(p) Assert.True(p.Compression = Compression.LZW And p.Bits = 1))
+        Assert.True(pages(2).IsDark(50, 55) And Not pages(2).IsDark(50, 15))
+    End Sub
+
+    <Fact>
+    Public Sub DefaultKeepsTheSourceFormatAndCcittOnColourFallsBackToLzw()
+        Dim output = IO.Path.Combine(folder, "kept.tif")
+        Assert.True(form.convert(Source("fax.tif", 1, 1), output, "convert"))
+        Assert.Equal(Compression.CCITTFAX4, TiffFiles.Read(output)(0).Compression)
+
+        form.ComboBoxGraphicsFormat.SelectedIndex = 1
+        form.ComboBoxTiffCompression.SelectedIndex = 1
+        output = IO.Path.Combine(folder, "g4.tif")
+        Assert.True(form.convert(Source("colour.tif", 1, 24), output, "convert"))
+        Assert.Equal(Compression.LZW, TiffFiles.Read(output)(0).Compression)
+    End Sub
+
+    <Fact>
+    Public Sub PageRangeMultistripAndFillOrderAreWritten()
+        form.ComboBoxGraphicsFormat.SelectedIndex = 1
+        form.ComboBoxTiffCompression.SelectedIndex = 6
+        form.TextBoxPageRange.Text = "2-3"
+        form.CheckBoxMultistrip.Checked = True
+        form.CheckBoxFillorder.Checked = True
+        Dim output = IO.Path.Combine(folder, "range.tif")
+        Assert.True(form.convert(Source("four.tif", 4, 1), output, "convert"))
+        Dim pages = TiffFiles.Read(output)
+        Assert.Equal(2, pages.Count)
+        Assert.True(pages(0).IsDark(50, 35) And pages(1).IsDark(50, 55))
+        Assert.True(pages(0).RowsPerStrip = 1 And pages(0).FillOrder = 2)
+    End Sub
+
+    <Fact>
+    Public Sub SplitWritesOneNumberedFilePerPage()
+        Dim pattern = IO.Path.Combine(folder, "page_[+0001].tif")
+        Assert.True(form.convert(Source("split.tif", 3, 1), pattern, "split"))
+        For page = 1 To 3
+            Dim pages = TiffFiles.Read(IO.Path.Combine(folder, "page_000" & page & ".tif"))
+            Assert.Single(pages)
+            Assert.True(pages(0).IsDark(50, 15 + (page - 1) * 20))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub MultiPageSourceToSinglePageFormatIsRefused()
+        form.ComboBoxGraphicsFormat.SelectedIndex = 3
+        Dim output = IO.Path.Combine(folder, "out.png")
+        Dim answered = MainWindow.Answer("Error", DialogResult.Yes)
+        Assert.False(form.convert(Source("three.tif", 3, 24), output, "convert"))
+        Assert.True(answered())
+        Assert.False(File.Exists(output))
+    End Sub
+End Class
