@@ -21,7 +21,7 @@ Namespace Leadtools
                 Case Else : format = PixelFormat.Format24bppRgb
             End Select
             Dim target As New Bitmap(source.Width, source.Height, format)
-            target.SetResolution(source.HorizontalResolution, source.VerticalResolution)
+            RasterImage.KeepResolution(source, target)
             Dim from As New PixelBuffer(source)
             If bits <= 8 Then target.Palette = PaletteFor(target.Palette, bits, sourceBits <= 8 AndAlso IsGrey(from.Palette))
             Dim into As New PixelBuffer(target)

@@ -77,9 +77,14 @@ Namespace Leadtools
 
         Friend Shared Function CopyOf(bitmap As Bitmap) As Bitmap
             Dim copy = bitmap.Clone(New Rectangle(0, 0, bitmap.Width, bitmap.Height), bitmap.PixelFormat)
-            copy.SetResolution(bitmap.HorizontalResolution, bitmap.VerticalResolution)
+            KeepResolution(bitmap, copy)
             Return copy
         End Function
+
+        ''' <summary>Gives target the resolution of source, where source has one (a new Bitmap here may have none).</summary>
+        Friend Shared Sub KeepResolution(source As Bitmap, target As Bitmap)
+            If source.HorizontalResolution > 0 AndAlso source.VerticalResolution > 0 Then target.SetResolution(source.HorizontalResolution, source.VerticalResolution)
+        End Sub
 
         ''' <summary>The pixels of the current page.</summary>
         Friend ReadOnly Property Bitmap As Bitmap
@@ -122,7 +127,7 @@ Namespace Leadtools
                 Return CInt(Math.Round(Bitmap.HorizontalResolution))
             End Get
             Set(value As Integer)
-                Bitmap.SetResolution(value, Bitmap.VerticalResolution)
+                Bitmap.SetResolution(value, If(Bitmap.VerticalResolution > 0, Bitmap.VerticalResolution, value))
             End Set
         End Property
 
@@ -131,7 +136,7 @@ Namespace Leadtools
                 Return CInt(Math.Round(Bitmap.VerticalResolution))
             End Get
             Set(value As Integer)
-                Bitmap.SetResolution(Bitmap.HorizontalResolution, value)
+                Bitmap.SetResolution(If(Bitmap.HorizontalResolution > 0, Bitmap.HorizontalResolution, value), value)
             End Set
         End Property
 

@@ -6,7 +6,20 @@ Public Class MainWindow
         Form = CylaRix.frmMain
         Form.Show()
         Application.DoEvents()
+        ' A run's log name is set by startprocess; convert alone logs here.
+        GetType(CylaRix.Form1).GetField("logfile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Form, Log)
+        ' A message box that no test expects is answered No after a second, so a run never hangs.
+        Dim seen As New HashSet(Of Form)
+        Dim fallback As New Timer With {.Interval = 1000}
+        AddHandler fallback.Tick, Sub()
+                                      For Each open In Application.OpenForms.Cast(Of Form).ToList()
+                                          If open.GetType.Name = "MessageBoxForm" AndAlso Not seen.Add(open) Then open.DialogResult = DialogResult.No
+                                      Next
+                                  End Sub
+        fallback.Start()
     End Sub
+
+    Public Shared ReadOnly Log As String = IO.Path.GetTempFileName
 
     ''' <summary>Puts the format lists, page ranges and options back as they are at start.</summary>
     Public Sub Reset()
@@ -18,6 +31,12 @@ Public Class MainWindow
         Form.CheckBoxMultistrip.Checked = False
         Form.CheckBoxFillorder.Checked = False
         Form.setformats(0)
+        For i = 0 To 15
+            For j = 0 To 20
+                CylaRix.specs(i, j) = ""
+            Next
+        Next
+        Options.Choose(Form)
     End Sub
 
     ''' <summary>
@@ -45,3 +64,19 @@ End Class
 Public Class MainWindowCollection
     Implements ICollectionFixture(Of MainWindow)
 End Class
+
+Public Module Options
+    ''' <summary>Turns option rows on as their dialogs do (f_status), clears the others, then lets convert_analyse pick the steps.</summary>
+    Public Sub Choose(form As CylaRix.Form1, ParamArray rows As Integer())
+        Dim status = CType(GetType(CylaRix.Form1).GetField("f_status", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), Boolean())
+        For i = 0 To status.Length - 1
+            status(i) = rows.Contains(i)
+        Next
+        Assert.True(form.convert_analyse())
+    End Sub
+
+    ''' <summary>Pixels per unit of the options' measures: the unit is inches or centimetres.</summary>
+    Public Function PerUnit(dpi As Integer) As Double
+        Return If(CylaRix.metrcs = "Inches", dpi, dpi / 2.54)
+    End Function
+End Module
