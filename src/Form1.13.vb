@@ -382,7 +382,7 @@ Partial Public Class Form1
                 s = "Width = " & ModuleMain.specs(7, 0) & vbCrLf & "Height = " & ModuleMain.specs(7, 1)
                 s = s & vbCrLf & ModuleMain.specs(7, 4)
             Case 8
-                s = IO.Path.GetFileName(ModuleMain.specs(8, 6))
+                s = IO.Path.GetFileName(ModuleMain.specs(8, 7))
             Case 9
                 ' Long text is cut to 20 characters plus "..." to keep the status label small.
                 If ModuleMain.specs(9, 9).Length > 20 Then
