@@ -121,8 +121,10 @@ Partial Public Class Form1
                         metrcs = ""
                     Case 1
                         metrcs = "Inches"
+                        cm = 1
                     Case 2
                         metrcs = "centimeters"
+                        cm = 2.54
                 End Select
                 preferences.Clear()
 
@@ -163,8 +165,7 @@ Partial Public Class Form1
 
 
             ' metrcs is empty only when the saved Metrics value is 0 or no settings were read. In
-            ' that case the region chooses both the unit and cm. When the unit comes from the
-            ' settings, cm is not set here.
+            ' that case the region chooses both the unit and cm.
             If metrcs = "" Then
                 Dim ri As RegionInfo = RegionInfo.CurrentRegion
                 If ri.IsMetric Then
