@@ -11,7 +11,7 @@ Public Class DialogTests
     End Function
 
     <Fact>
-    Public Sub PdfHoldsEveryPageOfEachFileAndSkipsUnreadableOnes()
+    Public Sub PdfAHoldsEveryPageOfEachFileAndSkipsUnreadableOnes()
         Directory.CreateDirectory(IO.Path.Combine(folder, "sub"))
         TiffFiles.Write(IO.Path.Combine(folder, "three.tif"), 3, 200, 100, 1, AddressOf Dark)
         TiffFiles.Write(IO.Path.Combine(folder, "sub", "one.tif"), 1, 200, 100, 24, AddressOf Dark)
@@ -20,6 +20,7 @@ Public Class DialogTests
         pdf.Show()
         pdf.ComboBoxFilter.SelectedItem = "*.tif"
         pdf.CheckBoxSubfolders.Checked = True
+        pdf.ComboBoxType.SelectedIndex = 1
         pdf.selectfolder(folder)
         Assert.Equal(2, pdf.pdffiles.Count)
         pdf.pdffiles.Add(IO.Path.Combine(folder, "notes.txt"))
@@ -29,6 +30,7 @@ Public Class DialogTests
         pdf.Close()
         Dim content = IO.File.ReadAllText(IO.Path.Combine(folder, "three.pdf"), System.Text.Encoding.ASCII)
         Assert.Equal(3, System.Text.RegularExpressions.Regex.Matches(content, "/Type\s*/Page\b").Count)
+        Assert.Contains("pdfaid:part", content)
         Assert.True(File.Exists(IO.Path.Combine(folder, "sub", "one.pdf")))
         Assert.False(File.Exists(IO.Path.Combine(folder, "notes.pdf")))
     End Sub
