@@ -46,4 +46,13 @@ Public Class OptionTests
         Assert.True(dark > 100, "text drawn at the top centre")
         Assert.False(page.IsDark(200, 250))
     End Sub
+
+    <Fact>
+    Public Sub QuarterTurnSwapsTheSidesOfThePage()
+        CylaRix.specs(1, 0) = "1"
+        Options.Choose(form, 1)
+        Dim page = Convert(1, Function(p, x, y) If(x < 20, Color.Black, Color.White))
+        Assert.True(page.Width = 300 And page.Height = 400, page.Width & "x" & page.Height)
+        Assert.True(page.IsDark(150, 390) Xor page.IsDark(150, 5))
+    End Sub
 End Class
