@@ -188,7 +188,7 @@ Namespace Leadtools
             If pixels = 0 Then pixels = 16
             Using font As New Font(family, pixels, style, GraphicsUnit.Pixel), format = CType(StringFormat.GenericTypographic.Clone, StringFormat)
                 Dim size As SizeF
-                Using measure = Graphics.FromImage(New Bitmap(1, 1))
+                Using sample As New Bitmap(1, 1), measure = Graphics.FromImage(sample)
                     size = measure.MeasureString(line, font, PointF.Empty, format)
                 End Using
                 size.Height = Math.Max(size.Height, font.GetHeight)

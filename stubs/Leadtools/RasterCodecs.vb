@@ -273,23 +273,11 @@ Namespace Leadtools.Codecs
                         End Using
                     End If
                     page += 1
-                Loop While page <= lastPage AndAlso page <= PageCount(image)
+                Loop While page <= lastPage AndAlso page <= image.PageCount
             Finally
                 image.Page = shownPage
             End Try
         End Sub
-
-        Private Shared Function PageCount(image As RasterImage) As Integer
-            Dim count = image.Page
-            Try
-                Do
-                    image.Page = count + 1
-                    count += 1
-                Loop
-            Catch ex As ArgumentOutOfRangeException
-            End Try
-            Return count
-        End Function
 
         Private Sub SaveSinglePage(page As Bitmap, stream As Stream, format As RasterImageFormat)
             Select Case format

@@ -93,6 +93,12 @@ Namespace Leadtools
             End Get
         End Property
 
+        Friend ReadOnly Property PageCount As Integer
+            Get
+                Return pages.Count
+            End Get
+        End Property
+
         ''' <summary>1-based; an image loaded with all its pages shows one of them at a time.</summary>
         Public Property Page As Integer
             Get
