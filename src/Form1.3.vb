@@ -45,7 +45,7 @@ Partial Public Class Form1
 
             'setup folders
 
-            tempfolder = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\DaldanorApps\DaldanorReformat"
+            tempfolder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "DaldanorApps", "DaldanorReformat")
 
             ' CreateDirectory also creates the missing DaldanorApps parent folder.
             If Directory.Exists(tempfolder) = False Then Directory.CreateDirectory(tempfolder)
@@ -56,7 +56,7 @@ Partial Public Class Form1
 
             tempsourcefile = tempfolder + "\tempsourcefile.tif"
 
-            previewfile = tempfolder + "\preview.xxx"
+            previewfile = Path.Combine(tempfolder, "preview.xxx")
             setup1 = tempfolder + "\setup1.xml"
             setup2 = tempfolder + "\setup2.xml"
             setup3 = tempfolder + "\setup3.xml"

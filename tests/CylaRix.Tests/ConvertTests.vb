@@ -2,10 +2,12 @@ Imports BitMiracle.LibTiff.Classic
 
 <Collection("Main window")>
 Public Class ConvertTests
+    Private ReadOnly main As MainWindow
     Private ReadOnly form As CylaRix.Form1
     Private ReadOnly folder As String = TiffFiles.NewFolder
 
     Public Sub New(main As MainWindow)
+        Me.main = main
         form = main.Form
         main.Reset()
     End Sub
@@ -79,7 +81,42 @@ Public Class ConvertTests
         Dim output = IO.Path.Combine(folder, "out.png")
         Dim answered = MainWindow.Answer("Error", DialogResult.Yes)
         Assert.False(form.convert(Source("three.tif", 3, 24), output, "convert"))
-        Assert.True(answered())
+        Assert.NotNull(answered())
         Assert.False(File.Exists(output))
+    End Sub
+
+    <Fact>
+    Public Sub CombineIntoOneFileTakesEveryPageAndTifDefaultKeepsOnlyMultiPageCompressions()
+        Dim png = IO.Path.Combine(folder, "b.png")
+        Using colour As New Bitmap(160, 80, Imaging.PixelFormat.Format24bppRgb)
+            colour.Save(png, Imaging.ImageFormat.Png)
+        End Using
+        Dim output = IO.Path.Combine(folder, "combined.tif")
+        form.ComboBoxGraphicsFormat.SelectedIndex = 1
+        main.Pick(Source("a.tif", 2, 1), png)
+        main.SetField("meth", "combine")
+        main.SetField("combomethod", "single")
+        form.SaveFileDialog1.FileName = output
+        form.run()
+        Dim pages = TiffFiles.Read(output)
+        Assert.Equal(3, pages.Count)
+        Assert.True(pages(0).IsDark(50, 15) And pages(1).IsDark(50, 35))
+        Assert.Equal(Compression.CCITTFAX4, pages(1).Compression)
+        Assert.Equal(Compression.LZW, pages(2).Compression)
+    End Sub
+
+    <Fact>
+    Public Sub AnExistingOutputIsAppendedToOverwrittenOrKept()
+        Dim output = Source("out.tif", 2, 1), one = Source("one.tif", 1, 1)
+        main.Pick(one)
+        Dim answers As New List(Of Tuple(Of Func(Of CylaRix.FormDialog, Button), Integer, Boolean)) From {
+            Tuple.Create(Of Func(Of CylaRix.FormDialog, Button), Integer, Boolean)(Function(dialog) dialog.ButtonAppend, 3, True),
+            Tuple.Create(Of Func(Of CylaRix.FormDialog, Button), Integer, Boolean)(Function(dialog) dialog.ButtonOverwrite, 1, True),
+            Tuple.Create(Of Func(Of CylaRix.FormDialog, Button), Integer, Boolean)(Function(dialog) dialog.ButtonStop, 1, False)}
+        For Each answer In answers
+            MainWindow.Answer(Of CylaRix.FormDialog)(Function(dialog) True, Sub(dialog) answer.Item1(dialog).PerformClick())
+            Assert.Equal(answer.Item3, form.convert(Source("two.tif", If(answer.Item3, 1, 2), 1), output, "convert"))
+            Assert.Equal(answer.Item2, TiffFiles.Read(output).Count)
+        Next
     End Sub
 End Class

@@ -7,7 +7,7 @@ Public Class MainWindow
         Form.Show()
         Application.DoEvents()
         ' A run's log name is set by startprocess; convert alone logs here.
-        GetType(CylaRix.Form1).GetField("logfile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Form, Log)
+        SetField("logfile", Log)
         ' A message box that no test expects is answered No after a second, so a run never hangs.
         Dim seen As New HashSet(Of Form)
         Dim fallback As New Timer With {.Interval = 1000}
@@ -31,6 +31,12 @@ Public Class MainWindow
         Form.CheckBoxMultistrip.Checked = False
         Form.CheckBoxFillorder.Checked = False
         Form.setformats(0)
+        SetField("preview", False)
+        SetField("saveoptions", False)
+        CylaRix.file_exists_option = ""
+        CylaRix.abort = False
+        CylaRix.nrFiles = 0
+        SetField("meth", "convert")
         For i = 0 To 15
             For j = 0 To 20
                 CylaRix.specs(i, j) = ""
@@ -39,25 +45,48 @@ Public Class MainWindow
         Options.Choose(Form)
     End Sub
 
+    ''' <summary>Sets one of Form1's private fields, as the program's own buttons and dialogs set them.</summary>
+    Public Sub SetField(name As String, value As Object)
+        GetType(CylaRix.Form1).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Form, value)
+    End Sub
+
+    ''' <summary>Selects files as the file selection button does.</summary>
+    Public Sub Pick(ParamArray files As String())
+        CylaRix.filenamearray = files
+        CylaRix.nrFiles = files.Length
+        CylaRix.selectedsourcefileoption = "files"
+        CylaRix.selectedfolder = ""
+        CylaRix.view_filename = files(0)
+    End Sub
+
     ''' <summary>
     ''' Answers the next message box whose caption is given with the given result, from a timer
-    ''' that ticks inside its modal loop; the returned function tells whether it was answered.
+    ''' that ticks inside its modal loop; the returned function gives its message, Nothing until answered.
     ''' </summary>
-    Public Shared Function Answer(caption As String, result As DialogResult) As Func(Of Boolean)
-        Dim answered = False
+    Public Shared Function Answer(caption As String, result As DialogResult) As Func(Of String)
+        Dim message As String = Nothing
+        Answer(Of Form)(Function(open) open.GetType.Name = "MessageBoxForm" AndAlso open.Text = caption,
+                        Sub(open)
+                            message = CStr(open.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(open))
+                            open.DialogResult = result
+                        End Sub)
+        Return Function() message
+    End Function
+
+    ''' <summary>Acts once on the next shown form of type T that matches, from a timer that ticks inside its modal loop.</summary>
+    Public Shared Sub Answer(Of T As Form)(matches As Func(Of T, Boolean), act As Action(Of T))
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   For Each open In Application.OpenForms.Cast(Of Form).ToList()
-                                       If open.GetType.Name = "MessageBoxForm" AndAlso open.Text = caption Then
-                                           answered = True
+                                   For Each open In Application.OpenForms.OfType(Of T).ToList()
+                                       If open.Visible AndAlso matches(open) Then
                                            timer.Stop()
-                                           open.DialogResult = result
+                                           act(open)
+                                           Exit For
                                        End If
                                    Next
                                End Sub
         timer.Start()
-        Return Function() answered
-    End Function
+    End Sub
 End Class
 
 <CollectionDefinition("Main window")>
