@@ -467,7 +467,7 @@ Partial Public Class Form1
 
 
             myRasterImage = New RasterImage(bmp)
-            dummy = tempfolder + "\Watermark.png"
+            dummy = IO.Path.Combine(tempfolder, "Watermark.png")
             myCodecs.Save(myRasterImage, dummy, RasterImageFormat.Png, 1, 1, 1, 0, CodecsSavePageMode.Insert)
 
             bmp.Dispose()

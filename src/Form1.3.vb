@@ -254,7 +254,7 @@ Partial Public Class Form1
 
 
             ' A 1x1 24bpp bitmap is written once and reused on later starts.
-            dummyfile = tempfolder + "\dummy.bmp"
+            dummyfile = Path.Combine(tempfolder, "dummy.bmp")
             If File.Exists(dummyfile) = False Then
                 Dim bmpt As New Bitmap(1, 1, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
 

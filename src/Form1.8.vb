@@ -406,6 +406,8 @@ Partial Public Class Form1
                         Else
                             insertbmp = New Bitmap(specs(8, 7))
                         End If
+                        ' Under libgdiplus a new bitmap, or one read from a BMP file, has no resolution; GDI+ gives it 96 dpi.
+                        If insertbmp.HorizontalResolution = 0 Then insertbmp.SetResolution(96, 96)
                         Application.DoEvents()
                     Catch ex As Exception
                         Return "*Error Inserting Image"

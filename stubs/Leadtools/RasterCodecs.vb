@@ -246,10 +246,52 @@ Namespace Leadtools.Codecs
         Public Sub Save(image As RasterImage, stream As Stream, offset As Long, format As RasterImageFormat, bitsPerPixel As Integer)
             stream.Position = offset
             Using page = Depth.Convert(image.Bitmap, bitsPerPixel)
-                SaveSinglePage(page, stream, format)
+                If format = RasterImageFormat.Bmp Then
+                    WritePngWithResolution(page, stream)
+                Else
+                    SaveSinglePage(page, stream, format)
+                End If
             End Using
             stream.Position = offset
         End Sub
+
+        ''' <summary>
+        ''' The program reads a Bmp stream straight back with New Bitmap, and libgdiplus reads no
+        ''' resolution from a BMP: the page goes as a PNG with a pHYs chunk, which it does read.
+        ''' </summary>
+        Private Shared Sub WritePngWithResolution(page As Bitmap, stream As Stream)
+            Dim png As Byte()
+            Using buffer As New MemoryStream
+                page.Save(buffer, ImageFormat.Png)
+                png = buffer.ToArray
+            End Using
+            Dim chunk As New List(Of Byte)(Text.Encoding.ASCII.GetBytes("pHYs"))
+            For Each dpi In {page.HorizontalResolution, page.VerticalResolution}
+                chunk.AddRange(BigEndian(CUInt(Math.Round(dpi / 0.0254))))
+            Next
+            chunk.Add(1)
+            Dim afterHeader = 33
+            stream.Write(png, 0, afterHeader)
+            stream.Write(BigEndian(9), 0, 4)
+            stream.Write(chunk.ToArray, 0, chunk.Count)
+            stream.Write(BigEndian(Crc32(chunk)), 0, 4)
+            stream.Write(png, afterHeader, png.Length - afterHeader)
+        End Sub
+
+        Private Shared Function BigEndian(value As UInteger) As Byte()
+            Return {CByte(value >> 24), CByte((value >> 16) And &HFF), CByte((value >> 8) And &HFF), CByte(value And &HFF)}
+        End Function
+
+        Private Shared Function Crc32(bytes As IEnumerable(Of Byte)) As UInteger
+            Dim crc = &HFFFFFFFFUI
+            For Each b In bytes
+                crc = crc Xor b
+                For k = 1 To 8
+                    crc = If((crc And 1UI) = 1UI, &HEDB88320UI Xor (crc >> 1), crc >> 1)
+                Next
+            Next
+            Return Not crc
+        End Function
 
         ''' <summary>
         ''' Saves pages firstPage to lastPage (-1 for the last). TIFF codes hold several pages:

@@ -76,7 +76,12 @@ Namespace Leadtools
         End Sub
 
         Friend Shared Function CopyOf(bitmap As Bitmap) As Bitmap
-            Dim copy = bitmap.Clone(New Rectangle(0, 0, bitmap.Width, bitmap.Height), bitmap.PixelFormat)
+            ' Bytes are copied row by row: libgdiplus' Clone leaves stray bits at the end of 1-bit rows.
+            Dim copy As New Bitmap(bitmap.Width, bitmap.Height, bitmap.PixelFormat)
+            If Image.GetPixelFormatSize(bitmap.PixelFormat) <= 8 Then copy.Palette = bitmap.Palette
+            Dim into As New PixelBuffer(copy)
+            Array.Copy(New PixelBuffer(bitmap).Data, into.Data, into.Data.Length)
+            into.Commit()
             KeepResolution(bitmap, copy)
             Return copy
         End Function

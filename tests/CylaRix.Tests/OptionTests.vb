@@ -9,7 +9,7 @@ Public Class OptionTests
     End Sub
 
     Private Function Convert(bits As Integer, draw As Func(Of Integer, Integer, Integer, Color)) As TiffFiles.Page
-        Dim source = IO.Path.Combine(folder, "in.tif"), output = IO.Path.Combine(folder, "out.tif")
+        Dim source = IO.Path.Combine(folder, "in.tif"), output = IO.Path.Combine(folder, Guid.NewGuid.ToString & ".tif")
         TiffFiles.Write(source, 1, 400, 300, bits, draw)
         form.ComboBoxGraphicsFormat.SelectedIndex = 1
         form.ComboBoxTiffCompression.SelectedIndex = 3
@@ -54,5 +54,93 @@ Public Class OptionTests
         Dim page = Convert(1, Function(p, x, y) If(x < 20, Color.Black, Color.White))
         Assert.True(page.Width = 300 And page.Height = 400, page.Width & "x" & page.Height)
         Assert.True(page.IsDark(150, 390) Xor page.IsDark(150, 5))
+    End Sub
+    ''' <summary>A measure in the options' unit for a length in pixels at 100 dpi.</summary>
+    Private Shared Function Units(pixels As Integer) As String
+        Return CStr(pixels / Options.PerUnit(100))
+    End Function
+
+    Private Shared Function Square(p As Integer, x As Integer, y As Integer) As Color
+        Return If(x >= 100 And x < 150 And y >= 50 And y < 100, Color.Black, Color.White)
+    End Function
+
+    <Fact>
+    Public Sub InvertTurnsAOneBitPageOver()
+        CylaRix.specs(0, 0) = "False" : CylaRix.specs(0, 1) = "True" : CylaRix.specs(0, 2) = "False"
+        CylaRix.specs(0, 3) = "False" : CylaRix.specs(0, 4) = "False" : CylaRix.specs(0, 5) = "0" : CylaRix.specs(0, 6) = "0"
+        Options.Choose(form, 0)
+        Dim page = Convert(1, AddressOf Square)
+        Assert.True(page.Bits = 1 And Not page.IsDark(120, 70) And page.IsDark(300, 200))
+    End Sub
+
+    <Fact>
+    Public Sub ResolutionResamplesOrOnlyRetagsThePage()
+        For Each resample In {True, False}
+            CylaRix.specs(2, 0) = "200" : CylaRix.specs(2, 1) = "200" : CylaRix.specs(2, 2) = "False" : CylaRix.specs(2, 3) = If(resample, "0", "1")
+            Options.Choose(form, 2)
+            Dim page = Convert(1, AddressOf Square)
+            Assert.Equal(200.0F, page.XResolution)
+            Assert.Equal(If(resample, 800, 400), page.Width)
+            Assert.True(page.IsDark(If(resample, 240, 120), If(resample, 140, 70)))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CanvasCentresThePageOnTheLargerSize()
+        CylaRix.specs(7, 0) = Units(600) : CylaRix.specs(7, 1) = Units(400) : CylaRix.specs(7, 2) = "0" : CylaRix.specs(7, 3) = "4"
+        Options.Choose(form, 7)
+        Dim page = Convert(1, AddressOf Square)
+        Assert.True(Math.Abs(page.Width - 600) <= 1 And Math.Abs(page.Height - 400) <= 1, page.Width & "x" & page.Height)
+        Assert.True(page.IsDark(225, 125) And Not page.IsDark(125, 75))
+    End Sub
+
+    <Fact>
+    Public Sub ImagingBoxIsBlittedIntoAOneBitPageUnlessItIsColoured()
+        For Each box In {"b", "r"}
+            CylaRix.specs(8, 0) = Units(200) : CylaRix.specs(8, 1) = Units(150) : CylaRix.specs(8, 2) = Units(50) : CylaRix.specs(8, 3) = Units(50)
+            CylaRix.specs(8, 4) = "False" : CylaRix.specs(8, 5) = "0" : CylaRix.specs(8, 6) = "False" : CylaRix.specs(8, 7) = box
+            Options.Choose(form, 8)
+            Dim page = Convert(1, AddressOf Square)
+            Dim inside = page.GetColor(225, 175)
+            If box = "b" Then
+                Assert.True(page.Bits = 1 And page.IsDark(225, 175))
+            Else
+                Assert.True(page.Bits > 1 And inside.R > 200 And inside.G < 60, inside.ToString)
+            End If
+            Assert.True(page.IsDark(120, 70) And Not page.IsDark(260, 175))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ColourAnnotationOnAOneBitPageIsDrawnInColourAtTheSameResolution()
+        CylaRix.specs(9, 0) = "3"
+        CylaRix.specs(9, 3) = "DejaVu Sans" : CylaRix.specs(9, 4) = "20" : CylaRix.specs(9, 5) = "0"
+        CylaRix.specs(9, 6) = CStr(Color.Red.ToArgb) : CylaRix.specs(9, 7) = "0"
+        CylaRix.specs(9, 9) = "Draft"
+        Options.Choose(form, 9)
+        Dim page = Convert(1, AddressOf Square)
+        Assert.Equal(100, CInt(page.XResolution))
+        Dim red = 0
+        For y = 0 To 59
+            For x = 0 To page.Width - 1
+                If page.GetColor(x, y).R > 200 And page.GetColor(x, y).G < 80 Then red += 1
+            Next
+        Next
+        Assert.True(red > 30, red & " red pixels")
+    End Sub
+
+    <Fact>
+    Public Sub WatermarkIsStretchedIntoTheMiddleOfAOneBitPage()
+        CylaRix.specs(10, 0) = "0" : CylaRix.specs(10, 1) = "0" : CylaRix.specs(10, 2) = "False" : CylaRix.specs(10, 3) = "DRAFT"
+        Options.Choose(form, 10)
+        Dim page = Convert(1, Function(p, x, y) Color.White)
+        Assert.Equal(1, page.Bits)
+        Dim rows(page.Height - 1) As Integer
+        For y = 0 To page.Height - 1
+            For x = 0 To page.Width - 1
+                If page.IsDark(x, y) Then rows(y) += 1
+            Next
+        Next
+        Assert.True(rows.Skip(100).Take(100).Sum > 500 And rows.Take(60).Sum = 0 And rows.Skip(240).Sum = 0)
     End Sub
 End Class
