@@ -1,8 +1,10 @@
 <Collection("Main window")>
 Public Class DialogTests
+    Private ReadOnly main As MainWindow
     Private ReadOnly folder As String = TiffFiles.NewFolder
 
     Public Sub New(main As MainWindow)
+        Me.main = main
         main.Reset()
     End Sub
 
@@ -33,5 +35,40 @@ Public Class DialogTests
         Assert.Contains("pdfaid:part", content)
         Assert.True(File.Exists(IO.Path.Combine(folder, "sub", "one.pdf")))
         Assert.False(File.Exists(IO.Path.Combine(folder, "notes.pdf")))
+    End Sub
+
+    Private Function Convert(main As MainWindow) As TiffFiles.Page
+        Dim source = IO.Path.Combine(folder, "in.tif"), output = IO.Path.Combine(folder, "out.tif")
+        TiffFiles.Write(source, 1, 400, 300, 1, Function(p, x, y) If(x >= 100 And x < 150 And y >= 50 And y < 100, Color.Black, Color.White))
+        Assert.True(main.Form.convert_analyse())
+        Assert.True(main.Form.convert(source, output, "convert"))
+        Return TiffFiles.Read(output)(0)
+    End Function
+
+    <Fact>
+    Public Sub BordersDialogTurnsItsRowOnAndConvertBlanksOutsideTheBorders()
+        Dim unit = Options.PerUnit(100)
+        MainWindow.Answer(Of CylaRix.FormBorders)(Function(dialog) True,
+            Sub(dialog)
+                dialog.TextBoxBorderLeft.Text = CStr(120 / unit) : dialog.TextBoxBorderTop.Text = CStr(60 / unit)
+                dialog.TextBoxBorderRight.Text = CStr(260 / unit) : dialog.TextBoxBorderBottom.Text = "0"
+                dialog.ButtonOK.PerformClick()
+            End Sub)
+        main.Form.openform(3)
+        Dim page = Convert(main)
+        Assert.True(page.IsDark(130, 70) And Not page.IsDark(110, 70) And Not page.IsDark(145, 70) And Not page.IsDark(130, 55))
+    End Sub
+
+    <Fact>
+    Public Sub ShiftDialogTurnsItsRowOnAndConvertMovesThePage()
+        Dim unit = Options.PerUnit(100)
+        MainWindow.Answer(Of CylaRix.FormShift)(Function(dialog) True,
+            Sub(dialog)
+                dialog.TextBoxShiftHorizontal.Text = CStr(50 / unit) : dialog.TextBoxShiftVertical.Text = CStr(-25 / unit)
+                dialog.ButtonOK.PerformClick()
+            End Sub)
+        main.Form.openform(5)
+        Dim page = Convert(main)
+        Assert.True(page.IsDark(190, 30) And Not page.IsDark(110, 60))
     End Sub
 End Class

@@ -143,4 +143,53 @@ Public Class OptionTests
         Next
         Assert.True(rows.Skip(100).Take(100).Sum > 500 And rows.Take(60).Sum = 0 And rows.Skip(240).Sum = 0)
     End Sub
+
+    <Fact>
+    Public Sub AutomaticTurnsOnlyTurnPagesOfTheirShape()
+        CylaRix.specs(1, 0) = "4"
+        Options.Choose(form, 1)
+        For Each wide In {True, False}
+            Dim source = IO.Path.Combine(folder, "shape.tif"), output = IO.Path.Combine(folder, Guid.NewGuid.ToString & ".tif")
+            TiffFiles.Write(source, 1, If(wide, 400, 300), If(wide, 300, 400), 1, Function(p, x, y) Color.White)
+            Assert.True(form.convert(source, output, "convert"))
+            Assert.Equal(300, TiffFiles.Read(output)(0).Width)
+        Next
+    End Sub
+
+    Private Shared Sub PreProcess(invert As Boolean, deskew As Boolean, despeckle As Boolean, blank As Boolean)
+        CylaRix.specs(0, 0) = "False" : CylaRix.specs(0, 1) = CStr(invert) : CylaRix.specs(0, 2) = CStr(deskew)
+        CylaRix.specs(0, 3) = CStr(despeckle) : CylaRix.specs(0, 4) = CStr(blank) : CylaRix.specs(0, 5) = "1" : CylaRix.specs(0, 6) = "0"
+    End Sub
+
+    <Fact>
+    Public Sub DeskewStraightensAPageTurnedByThreeDegrees()
+        PreProcess(False, True, False, False)
+        Options.Choose(form, 0)
+        Dim slope = Math.Tan(3 * Math.PI / 180)
+        Dim page = Convert(1, Function(p, x, y) If(((y - 150) - slope * (x - 200)) Mod 60 < 8 And y > 40 And y < 260 And x > 40 And x < 360, Color.Black, Color.White))
+        Dim firstDark = Function(x As Integer) Enumerable.Range(100, 80).First(Function(y) page.IsDark(x, y))
+        Assert.True(Math.Abs(firstDark(80) - firstDark(320)) <= 3, firstDark(80) & " " & firstDark(320))
+        Assert.Equal(100, CInt(page.XResolution))
+    End Sub
+
+    <Fact>
+    Public Sub DespeckleRemovesIsolatedSpecksOnly()
+        PreProcess(False, False, True, False)
+        Options.Choose(form, 0)
+        Dim page = Convert(1, Function(p, x, y) If(Square(p, x, y) = Color.Black Or (x Mod 50 = 25 And y Mod 50 = 25 And x > 200), Color.Black, Color.White))
+        Assert.True(page.IsDark(120, 70))
+        Assert.False(page.IsDark(275, 175) Or page.IsDark(325, 225))
+    End Sub
+
+    <Fact>
+    Public Sub BlankPagesAreLeftOut()
+        PreProcess(False, False, False, True)
+        Options.Choose(form, 0)
+        Dim source = IO.Path.Combine(folder, "three.tif"), output = IO.Path.Combine(folder, "kept.tif")
+        TiffFiles.Write(source, 3, 400, 300, 1, Function(p, x, y) If(p <> 1 And x > 100 And x < 300 And y > 100 And y < 120, Color.Black, Color.White))
+        form.ComboBoxGraphicsFormat.SelectedIndex = 1
+        form.ComboBoxTiffCompression.SelectedIndex = 3
+        Assert.True(form.convert(source, output, "convert"))
+        Assert.Equal(2, TiffFiles.Read(output).Count)
+    End Sub
 End Class
