@@ -26,6 +26,8 @@ Public Class MainWindow
         Form.ComboBoxGraphicsFormat.SelectedIndex = 0
         Form.ComboBoxTiffCompression.SelectedIndex = 0
         Form.ComboBoxColorDepth.SelectedIndex = 0
+        CylaRix.selectedfolder = ""
+        Form.CheckBoxSubfolders.Checked = False
         Form.TextBoxPageRange.Text = ""
         Form.TextBoxPageRange2.Text = ""
         Form.CheckBoxMultistrip.Checked = False
