@@ -224,9 +224,8 @@ Partial Public Class Form1
             Next
 
 
-            ' Group 0 counts as set if any of its first five flags is True. A blank flag makes
-            ' CBool throw, which ends in the corrupt-file message.
-            If Not CBool(specs(0, 0)) And Not CBool(specs(0, 1)) And Not CBool(specs(0, 2)) And Not CBool(specs(0, 3)) And Not CBool(specs(0, 4)) Then
+            ' Group 0 counts as set if any of its first five flags is True; blank flags count as off.
+            If Not {specs(0, 0), specs(0, 1), specs(0, 2), specs(0, 3), specs(0, 4)}.Contains("True") Then
 
             Else
                 f_status(0) = True
