@@ -20,12 +20,12 @@ Public Class FormCombine
             Exit Sub
         End If
         Me.Tag = "OK"
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub ButtonCancel_Click(sender As Object, e As EventArgs) Handles ButtonCancel.Click
         Me.Tag = "Cancel"
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub ButtonFolder_Click(sender As Object, e As EventArgs) Handles ButtonFolder.Click

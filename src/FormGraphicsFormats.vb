@@ -5,9 +5,10 @@
 Public Class FormGraphicsFormats
 
     Private Sub Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel.Click
-        ' Hide rather than Close keeps the instance and its list selection for the caller to read.
+        ' DialogResult rather than Close keeps the instance and its list selection for the caller to
+        ' read, and unlike Hide gives the main window back under Mono.
         Me.Tag = ""
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
@@ -19,7 +20,7 @@ Public Class FormGraphicsFormats
         End If
 
         Me.Tag = "OK"
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub FormGraphicsFormats_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
@@ -80,6 +81,6 @@ Public Class FormGraphicsFormats
     Private Sub ListBoxFormats_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBoxFormats.Click
 
         Me.Tag = "OK"
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 End Class

@@ -19,15 +19,15 @@ Public Class FormSplitMulti
             MessageBox.Show("Please select a folder.", "Split files", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        ' Hide rather than Close keeps the form and its fields readable after ShowDialog returns;
-        ' the caller checks Tag.
+        ' DialogResult ends ShowDialog and hides the form without closing it (unlike Hide, it also
+        ' gives the main window back under Mono), so its fields stay readable; the caller checks Tag.
         Me.Tag = "OK"
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub ButtonCancel_Click(sender As Object, e As EventArgs) Handles ButtonCancel.Click
         Me.Tag = "Cancel"
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub ButtonFolder_Click( sender As Object,  e As EventArgs) Handles ButtonFolder.Click

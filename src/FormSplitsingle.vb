@@ -20,15 +20,16 @@ Public Class FormSplitSingle
             MessageBox.Show("Please specify a valid extension. tif, gif, png, bmp and jpg extensions will create associated file formats.  Other extensions will create formats specified in the Graphics Formats field.  If not specified, TIFF files will be created.", "Split Files", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return
         End If
-        ' Hide, not Close, ends the modal ShowDialog but keeps the form alive, so the caller can
-        ' still read Tag and the chosen file name.
+        ' DialogResult, not Close, ends the modal ShowDialog but keeps the form alive (and, unlike
+        ' Hide, gives the main window back under Mono), so the caller can still read Tag and the
+        ' chosen file name.
         Me.Tag = "OK"
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
         Me.Tag = "Cancel"
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub ButtonFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFolder.Click
