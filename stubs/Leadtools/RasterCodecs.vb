@@ -256,8 +256,9 @@ Namespace Leadtools.Codecs
         End Sub
 
         ''' <summary>
+        ''' A PNG with the page's resolution in a pHYs chunk, which libgdiplus does not write but reads.
         ''' The program reads a Bmp stream straight back with New Bitmap, and libgdiplus reads no
-        ''' resolution from a BMP: the page goes as a PNG with a pHYs chunk, which it does read.
+        ''' resolution from a BMP, so such a stream is written this way too.
         ''' </summary>
         Private Shared Sub WritePngWithResolution(page As Bitmap, stream As Stream)
             Dim png As Byte()
@@ -265,6 +266,10 @@ Namespace Leadtools.Codecs
                 page.Save(buffer, ImageFormat.Png)
                 png = buffer.ToArray
             End Using
+            If page.HorizontalResolution <= 0 Then
+                stream.Write(png, 0, png.Length)
+                Return
+            End If
             Dim chunk As New List(Of Byte)(Text.Encoding.ASCII.GetBytes("pHYs"))
             For Each dpi In {page.HorizontalResolution, page.VerticalResolution}
                 chunk.AddRange(BigEndian(CUInt(Math.Round(dpi / 0.0254))))
@@ -321,23 +326,42 @@ Namespace Leadtools.Codecs
             End Try
         End Sub
 
+        ''' <summary>libgdiplus writes no resolution into a PNG or JPEG and 96 dpi into a BMP: the page's own goes in.</summary>
         Private Sub SaveSinglePage(page As Bitmap, stream As Stream, format As RasterImageFormat)
-            Select Case format
-                Case RasterImageFormat.Bmp
-                    page.Save(stream, ImageFormat.Bmp)
-                Case RasterImageFormat.Png
-                    page.Save(stream, ImageFormat.Png)
-                Case RasterImageFormat.Gif
-                    page.Save(stream, ImageFormat.Gif)
-                Case RasterImageFormat.Jpeg, RasterImageFormat.Jpeg411, RasterImageFormat.Jpeg422
-                    Dim encoder = Array.Find(ImageCodecInfo.GetImageEncoders, Function(codec) codec.FormatID = ImageFormat.Jpeg.Guid)
-                    Using parameters As New EncoderParameters(1), colour = Depth.Convert(page, 24)
-                        parameters.Param(0) = New EncoderParameter(Imaging.Encoder.Quality, CLng(JpegQuality))
-                        colour.Save(stream, encoder, parameters)
-                    End Using
-                Case Else
-                    Throw New NotSupportedException("Cannot write format " & format.ToString)
-            End Select
+            If format = RasterImageFormat.Png Then
+                WritePngWithResolution(page, stream)
+                Return
+            End If
+            Dim bytes As Byte()
+            Using buffer As New MemoryStream
+                Select Case format
+                    Case RasterImageFormat.Bmp
+                        page.Save(buffer, ImageFormat.Bmp)
+                    Case RasterImageFormat.Gif
+                        page.Save(buffer, ImageFormat.Gif)
+                    Case RasterImageFormat.Jpeg, RasterImageFormat.Jpeg411, RasterImageFormat.Jpeg422
+                        Dim encoder = Array.Find(ImageCodecInfo.GetImageEncoders, Function(codec) codec.FormatID = ImageFormat.Jpeg.Guid)
+                        Using parameters As New EncoderParameters(1), colour = Depth.Convert(page, 24)
+                            parameters.Param(0) = New EncoderParameter(Imaging.Encoder.Quality, CLng(JpegQuality))
+                            colour.Save(buffer, encoder, parameters)
+                        End Using
+                    Case Else
+                        Throw New NotSupportedException("Cannot write format " & format.ToString)
+                End Select
+                bytes = buffer.ToArray
+            End Using
+            Dim x = CInt(Math.Round(page.HorizontalResolution)), y = CInt(Math.Round(page.VerticalResolution))
+            If format = RasterImageFormat.Bmp AndAlso x > 0 Then
+                ' BITMAPINFOHEADER pixels per metre, little-endian, at 38 and 42.
+                BitConverter.GetBytes(CInt(Math.Round(x / 0.0254))).CopyTo(bytes, 38)
+                BitConverter.GetBytes(CInt(Math.Round(y / 0.0254))).CopyTo(bytes, 42)
+            ElseIf format <> RasterImageFormat.Gif AndAlso x > 0 AndAlso bytes(3) = &HE0 Then
+                ' JFIF header: units 1 (dots per inch) at 13, then X and Y density, big-endian.
+                bytes(13) = 1
+                Array.Copy(BigEndian(CUInt(x)), 2, bytes, 14, 2)
+                Array.Copy(BigEndian(CUInt(y)), 2, bytes, 16, 2)
+            End If
+            stream.Write(bytes, 0, bytes.Length)
         End Sub
 
         ''' <summary>QualityFactor 2 (best) to 255 as a quality of 100 down to 1.</summary>

@@ -119,4 +119,21 @@ Public Class ConvertTests
             Assert.Equal(answer.Item2, TiffFiles.Read(output).Count)
         Next
     End Sub
+
+    <Fact>
+    Public Sub SinglePageFormatsKeepThePageResolution()
+        For Each choice In {3, 4, 5}
+            main.Reset()
+            form.ComboBoxGraphicsFormat.SelectedIndex = choice
+            Dim output = IO.Path.Combine(folder, "out" & choice & CylaRix.newextension)
+            Assert.True(form.convert(Source("page.tif", 1, 24), output, "convert"))
+            If choice = 4 Then
+                Assert.Equal(3937, BitConverter.ToInt32(File.ReadAllBytes(output), 38))
+            Else
+                Using stream = File.OpenRead(output), page As New Bitmap(stream)
+                    Assert.Equal(100, CInt(page.HorizontalResolution))
+                End Using
+            End If
+        Next
+    End Sub
 End Class
