@@ -23,11 +23,12 @@ Public Class FormGraphicsFormats
         Me.DialogResult = DialogResult.OK
     End Sub
 
-    Private Sub FormGraphicsFormats_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub FormGraphicsFormats_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
         ' Lets pending messages, such as painting, be processed before the list is filled.
         Application.DoEvents()
 
-        ' Activated fires on every activation, so the empty check fills the list only once.
+        ' Activated fires on every activation (Mono raises only Shown), so the empty check fills the
+        ' list only once.
         If Me.ListBoxFormats.Items.Count = 0 Then
             ' Each entry is a format code, a colon and a name. The gap after the colon shrinks for
             ' three-digit codes, so names do not start at a fixed offset.
