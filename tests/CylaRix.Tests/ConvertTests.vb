@@ -136,4 +136,17 @@ Public Class ConvertTests
             End If
         Next
     End Sub
+
+    <Fact>
+    Public Sub OtherFormatsDialogOffersTheRemainingCodes()
+        MainWindow.Answer(Of CylaRix.FormGraphicsFormats)(Function(dialog) True,
+            Sub(dialog)
+                dialog.ListBoxFormats.SelectedItem = "25:   Ccitt"
+                If dialog.ListBoxFormats.SelectedIndex < 0 Then dialog.Cancel.PerformClick() Else dialog.ButtonOK.PerformClick()
+            End Sub)
+        form.ComboBoxGraphicsFormat.SelectedIndex = 6
+        Dim output = IO.Path.Combine(folder, "rle.tif")
+        Assert.True(form.convert(Source("fax1.tif", 1, 1), output, "convert"))
+        Assert.Equal(Compression.CCITTRLE, TiffFiles.Read(output)(0).Compression)
+    End Sub
 End Class
