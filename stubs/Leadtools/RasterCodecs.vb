@@ -246,11 +246,7 @@ Namespace Leadtools.Codecs
         Public Sub Save(image As RasterImage, stream As Stream, offset As Long, format As RasterImageFormat, bitsPerPixel As Integer)
             stream.Position = offset
             Using page = Depth.Convert(image.Bitmap, bitsPerPixel)
-                If format = RasterImageFormat.Bmp Then
-                    WritePngWithResolution(page, stream)
-                Else
-                    SaveSinglePage(page, stream, format)
-                End If
+                SaveSinglePage(page, stream, If(format = RasterImageFormat.Bmp, RasterImageFormat.Png, format))
             End Using
             stream.Position = offset
         End Sub
