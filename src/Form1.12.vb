@@ -589,11 +589,9 @@ Partial Public Class Form1
     Private Sub LastSavedFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If lastsavedfile = "" Then Exit Sub
         Try
-            Dim pProcess As New System.Diagnostics.Process
-            ' Starting a document path opens it in the program associated with its extension.
+            ' The document opens in the program associated with its extension.
             ' Failures are ignored.
-            pProcess.StartInfo.FileName = lastsavedfile
-            pProcess.Start()
+            openassociated(lastsavedfile)
         Catch ex As Exception
 
         End Try

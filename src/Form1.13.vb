@@ -391,7 +391,7 @@ Partial Public Class Form1
                     s = ModuleMain.specs(9, 10) & ":" & vbCrLf & ModuleMain.specs(9, 9)
                 End If
             Case 10
-                s = ModuleMain.specs(10, 2)
+                s = ModuleMain.specs(10, 3)
         End Select
         ' Places the label 48 px right of the icon, in form coordinates: the panel offset plus the
         ' icon offset.
@@ -413,10 +413,8 @@ Partial Public Class Form1
         OpenFileDialogLog.FilterIndex = 1
         OpenFileDialogLog.InitialDirectory = tempfolder
         If OpenFileDialogLog.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Dim process1 As New Process
-            ' With the shell, the log opens in the program associated with .txt.
-            process1.StartInfo.FileName = OpenFileDialogLog.FileName
-            process1.Start()
+            ' The log opens in the program associated with .txt.
+            openassociated(OpenFileDialogLog.FileName)
         End If
     End Sub
     Private Sub ExitToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem1.Click
@@ -425,11 +423,9 @@ Partial Public Class Form1
     Private Sub HelpToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Try
-            Dim process1 As New Process
             ' Any failure to start the guide, such as a missing file or no PDF viewer, falls into
             ' the Catch.
-            process1.StartInfo.FileName = Application.StartupPath & "\user_guide_DaldanorReformat.pdf"
-            process1.Start() : process1 = Nothing
+            openassociated(Application.StartupPath & "\user_guide_DaldanorReformat.pdf")
         Catch
             MessageBox.Show("Acrobat Reader is missing or User Guide file not found.  Please go to www.docimaging.example/manuals.html.", "Missing File", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

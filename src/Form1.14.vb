@@ -143,12 +143,8 @@ Partial Public Class Form1
 
     Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
         Try
-            Dim Proc As New Process
-            ' Start hands the URL to the shell's default handler. Close only releases this Process
-            ' object and leaves the browser open.
-            Proc.StartInfo.FileName = "http://vendor.example/faq/reformat.html"
-            Proc.Start()
-            Proc.Close()
+            ' The URL goes to the default browser.
+            openassociated("http://vendor.example/faq/reformat.html")
         Catch ex As Exception
             ' Any failure to launch only beeps.
             Beep()
@@ -157,10 +153,7 @@ Partial Public Class Form1
 
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
         Try
-            Dim Proc As New Process
-            Proc.StartInfo.FileName = "http://vendor.example/updates/reformat.html"
-            Proc.Start()
-            Proc.Close()
+            openassociated("http://vendor.example/updates/reformat.html")
         Catch ex As Exception
             Beep()
         End Try
@@ -168,10 +161,7 @@ Partial Public Class Form1
 
     Private Sub ToolStripMenuItem1_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
         Try
-            Dim Proc As New Process
-            Proc.StartInfo.FileName = "http://www.vendor.example"
-            Proc.Start()
-            Proc.Close()
+            openassociated("http://www.vendor.example")
         Catch ex As Exception
             Beep()
         End Try
@@ -546,7 +536,7 @@ Partial Public Class Form1
         Try
             Dim f As New FormFileLineup
             f.Text = "Select page"
-            f.Label1.Text = "Enter page number" + ControlChars.CrLf + "(1 - " + CStr(view_nrpages)
+            f.Label1.Text = "Enter page number" + ControlChars.CrLf + "(1 - " + CStr(view_nrpages) + ")"
             f.TextBox1.Text = ""
             f.Left = Me.Left + 200
             f.Top = Me.Top + 200
@@ -569,13 +559,11 @@ Partial Public Class Form1
 
     Private Sub HelpToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles HelpToolStripMenuItem2.Click
         Dim filename As String
-        filename = System.Windows.Forms.Application.StartupPath + "\CylaRix_user_guide.pdf"
+        filename = System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "CylaRix_user_guide.pdf")
         Try
-            Dim Proc As New Process
-            ' Opens the guide through the shell's .pdf association, so this fails if the file is
+            ' Opens the guide through the .pdf association, so this fails if the file is
             ' missing or no PDF viewer is registered.
-            Proc.StartInfo.FileName = filename
-            Proc.Start()
+            openassociated(filename)
         Catch ex As Exception
             MessageBox.Show("Cannot find " + filename + " file, or a PDF viewer is not available.  Please download the file from www.vendor.example/manuals.html. ", "Help", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try

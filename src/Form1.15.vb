@@ -147,11 +147,9 @@ Partial Public Class Form1
             Dim fn As String = SaveFileDialog1.FileName
             If fn <> "" Then
                 If System.IO.File.Exists(fn) Then
-                    Dim p As New System.Diagnostics.Process
-                    p.StartInfo.FileName = SaveFileDialog1.FileName
-                    ' The file opens in whichever program Windows associates with its extension.
+                    ' The file opens in whichever program is associated with its extension.
                     ' Any failure only beeps.
-                    p.Start()
+                    openassociated(SaveFileDialog1.FileName)
                 End If
             End If
         Catch ex As Exception

@@ -462,11 +462,8 @@ Partial Public Class Form1
     Private Sub OtherSoftwareToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Try
-            Dim P As New Process
-            ' Process.Start opens the address in the default browser.
-            P.StartInfo.FileName = "http://www.daldanor.example"
-            P.Start()
-            P.Close()
+            ' The address opens in the default browser.
+            openassociated("http://www.daldanor.example")
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Other software", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
@@ -572,7 +569,7 @@ Partial Public Class Form1
 
             ' Sorting uses the current culture's string order, so files are processed by path
             ' rather than in selection order.
-            Array.Sort(filenamearray)
+            Array.Sort(filenamearray, 0, J + 1)
             selectedsourcefileoption = "files"
 
             nrFiles = J + 1

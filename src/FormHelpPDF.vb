@@ -60,7 +60,7 @@ Public Class FormHelpPDF
 
     Private Sub RichTextBox1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles RichTextBox1.LinkClicked
         ' Opens the clicked link with the shell's default handler.
-        System.Diagnostics.Process.Start(e.LinkText)
+        openassociated(e.LinkText)
     End Sub
 
 End Class

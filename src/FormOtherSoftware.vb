@@ -50,6 +50,6 @@ Public Class FormOtherSoftware
 
     Private Sub RichTextBox1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles RichTextBox1.LinkClicked
         ' Passes the clicked text to the shell, which opens it with its default handler.
-        System.Diagnostics.Process.Start(e.LinkText)
+        openassociated(e.LinkText)
     End Sub
 End Class

@@ -125,4 +125,16 @@ Module ModuleMain
     Public backupfolder As String = ""
     Public bmp As Bitmap = Nothing
 
+    ''' <summary>
+    ''' Opens a document or web address in its associated program. Mono on Unix hands neither
+    ''' to the desktop's opener, so there xdg-open gets the target as its one argument.
+    ''' </summary>
+    Public Sub openassociated(ByVal target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & target & """")
+        Else
+            Process.Start(target)
+        End If
+    End Sub
+
     End Module

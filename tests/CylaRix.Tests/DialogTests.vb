@@ -71,4 +71,17 @@ Public Class DialogTests
         Dim page = Convert(main)
         Assert.True(page.IsDark(190, 30) And Not page.IsDark(110, 60))
     End Sub
+
+    <Fact>
+    Public Sub WatermarkDialogTurnsItsRowOnAndItsSummaryShowsTheText()
+        MainWindow.Answer(Of CylaRix.FormWatermark)(Function(dialog) True,
+            Sub(dialog)
+                dialog.TextBoxWatermark.Text = "DRAFT"
+                dialog.ButtonOK.PerformClick()
+            End Sub)
+        main.Form.openform(10)
+        Dim icons = CType(GetType(CylaRix.Form1).GetField("f", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main.Form), PictureBox())
+        GetType(Control).GetMethod("OnMouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(icons(10), {EventArgs.Empty})
+        Assert.Equal("DRAFT", main.Form.LabelStatus.Text)
+    End Sub
 End Class

@@ -52,6 +52,27 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub FilesPickedBesideARefusedOneAreAllKeptAndConverted()
+        Dim picked = Source("b.tif", "a.tif")
+        File.WriteAllText(IO.Path.Combine(folder, "doc.pdf"), "%PDF-1.4")
+        Dim refused = MainWindow.Answer("Add file", DialogResult.OK)
+        MainWindow.Answer(Of Form)(Function(dialog) dialog.Text.StartsWith("Select files"),
+            Sub(dialog)
+                Dim lists = dialog.Controls.OfType(Of ComboBox).ToList()
+                lists(0).SelectedIndex = 2
+                lists(1).Text = String.Join(" ", {"b.tif", "doc.pdf", "a.tif"}.Select(Function(name) """" & IO.Path.Combine(folder, name) & """"))
+                dialog.Controls.OfType(Of Button).First(Function(button) button.Text = "Open").PerformClick()
+            End Sub)
+        form.open_initialfiles()
+        Assert.Contains("doc.pdf", refused())
+        Assert.Equal(2, CylaRix.nrFiles)
+        Assert.Equal(picked.Reverse, CylaRix.filenamearray.Take(2))
+        main.SetField("destfolder_orig", output & IO.Path.DirectorySeparatorChar)
+        form.run()
+        Assert.Equal({"a.tif", "b.tif"}, Directory.GetFiles(output).Select(AddressOf IO.Path.GetFileName).OrderBy(Function(name) name))
+    End Sub
+
+    <Fact>
     Public Sub BatchCombineGroupsFilesByTheirFirstCharactersUnlessNamesAreTooShort()
         main.Pick(Source("a1.tif", "a2.tif", "b1.tif"))
         CombineInBatch("?-out.tif")

@@ -21,4 +21,30 @@ Public Class MainWindowTests
         Assert.Equal(5, form.ComboBoxColorDepth.Items.Count)
         Assert.Equal(12, form.ComboBoxJPEGQ.Items.Count)
     End Sub
+
+    <Fact>
+    Public Sub GuideLastFileAndAddressesGoToTheDesktopOpener()
+        Dim folder = TiffFiles.NewFolder, opened = IO.Path.Combine(folder, "opened.txt")
+        Dim opener = IO.Path.Combine(folder, "xdg-open"), last = IO.Path.Combine(folder, "last file.tif")
+        File.WriteAllText(opener, "#!/bin/sh" & vbLf & "echo ""$#:$1"" >> '" & opened & "'" & vbLf)
+        Process.Start("chmod", "+x " & opener).WaitForExit()
+        File.WriteAllText(last, "")
+        Dim path = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", folder & IO.Path.PathSeparator & path)
+        Try
+            main.Form.HelpToolStripMenuItem2.PerformClick()
+            main.Form.SaveFileDialog1.FileName = last
+            main.Form.OpenLastCreatedFileToolStripMenuItem.PerformClick()
+            main.Form.ToolStripMenuItem3.PerformClick()
+            Dim waited = Stopwatch.StartNew
+            While (Not File.Exists(opened) OrElse File.ReadAllLines(opened).Length < 3) AndAlso waited.ElapsedMilliseconds < 5000
+                Threading.Thread.Sleep(50)
+            End While
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+        End Try
+        Assert.True(File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(CylaRix.Form1).Assembly.Location), "CylaRix_user_guide.pdf")))
+        Dim guide = IO.Path.Combine(Application.StartupPath, "CylaRix_user_guide.pdf")
+        Assert.Equal({"1:" & guide, "1:" & last, "1:http://vendor.example/faq/reformat.html"}, File.ReadAllLines(opened).OrderBy(Function(line) line <> "1:" & guide).ThenBy(Function(line) line.StartsWith("1:http")))
+    End Sub
 End Class
