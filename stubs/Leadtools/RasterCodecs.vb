@@ -1,6 +1,7 @@
 ' Stand-in for LEADTOOLS (not the real toolkit): loads, describes and saves images with
-' System.Drawing and LibTiff.NET, with only the members that the program calls.
+' System.Drawing, LibTiff.NET and Magick.NET, with only the members that the program calls.
 Imports BitMiracle.LibTiff.Classic
+Imports ImageMagick
 Imports Leadtools
 
 Namespace Leadtools.Codecs
@@ -142,7 +143,7 @@ Namespace Leadtools.Codecs
             If IsTiff(fileName) Then
                 Using tif = OpenTiff(fileName, "r")
                     If totalPages Then info.TotalPages = tif.NumberOfDirectories
-                    If Not tif.SetDirectory(CShort(pageNumber - 1)) Then Throw New ArgumentOutOfRangeException(NameOf(pageNumber))
+                    If pageNumber < 1 OrElse Not tif.SetDirectory(CShort(pageNumber - 1)) Then Throw New ArgumentOutOfRangeException(NameOf(pageNumber))
                     info.Width = Field(tif, TiffTag.IMAGEWIDTH, 0)
                     info.Height = Field(tif, TiffTag.IMAGELENGTH, 0)
                     info.BitsPerPixel = Field(tif, TiffTag.BITSPERSAMPLE, 1) * Field(tif, TiffTag.SAMPLESPERPIXEL, 1)
@@ -176,7 +177,7 @@ Namespace Leadtools.Codecs
                 Using tif = OpenTiff(fileName, "r")
                     If lastPage = -1 Then lastPage = tif.NumberOfDirectories
                     For page = firstPage To lastPage
-                        If Not tif.SetDirectory(CShort(page - 1)) Then Throw New ArgumentOutOfRangeException(NameOf(lastPage))
+                        If page < 1 OrElse Not tif.SetDirectory(CShort(page - 1)) Then Throw New ArgumentOutOfRangeException(NameOf(lastPage))
                         If page = firstPage Then format = TiffFormat(tif)
                         pages.Add(ReadTiffPage(tif))
                     Next
@@ -227,7 +228,7 @@ Namespace Leadtools.Codecs
                 pixels.Commit()
             Else
                 Dim raster(width * height - 1) As Integer
-                If Not tif.ReadRGBAImageOriented(width, height, raster, Orientation.TOPLEFT) Then Throw New IOException("Cannot read the TIFF page")
+                If Not tif.ReadRGBAImageOriented(width, height, raster, BitMiracle.LibTiff.Classic.Orientation.TOPLEFT) Then Throw New IOException("Cannot read the TIFF page")
                 bmp = New Bitmap(width, height, PixelFormat.Format24bppRgb)
                 Dim pixels As New PixelBuffer(bmp)
                 For y = 0 To height - 1
@@ -328,6 +329,11 @@ Namespace Leadtools.Codecs
                 WritePngWithResolution(page, stream)
                 Return
             End If
+            Dim magick = MagickFormatOf(format)
+            If magick <> MagickFormat.Unknown Then
+                WriteWithMagick(page, stream, format, magick)
+                Return
+            End If
             Dim bytes As Byte()
             Using buffer As New MemoryStream
                 Select Case format
@@ -358,6 +364,69 @@ Namespace Leadtools.Codecs
                 Array.Copy(BigEndian(CUInt(y)), 2, bytes, 16, 2)
             End If
             stream.Write(bytes, 0, bytes.Length)
+        End Sub
+
+        ''' <summary>The Magick.NET format of a code that libgdiplus cannot write, or Unknown.</summary>
+        Private Shared Function MagickFormatOf(format As RasterImageFormat) As MagickFormat
+            Select Case format
+                Case RasterImageFormat.Pcx
+                    Return MagickFormat.Pcx
+                Case RasterImageFormat.Tga
+                    Return MagickFormat.Tga
+                Case RasterImageFormat.BmpRle
+                    Return MagickFormat.Bmp3
+                Case RasterImageFormat.Os2
+                    Return MagickFormat.Bmp2
+                Case RasterImageFormat.WinIco
+                    Return MagickFormat.Ico
+                Case RasterImageFormat.WinCur
+                    Return MagickFormat.Cur
+                Case RasterImageFormat.FaxG31Dim
+                    Return MagickFormat.Fax
+                Case RasterImageFormat.FaxG4
+                    Return MagickFormat.Group4
+                Case RasterImageFormat.Cals
+                    Return MagickFormat.Cals
+                Case RasterImageFormat.Exif, RasterImageFormat.ExifYcc, RasterImageFormat.ExifJpeg422, RasterImageFormat.ExifJpeg411
+                    Return MagickFormat.Jpeg
+                Case Else
+                    Return MagickFormat.Unknown
+            End Select
+        End Function
+
+        Private Declare Function dlopen Lib "libdl.so.2" (fileName As String, flags As Integer) As IntPtr
+
+        ''' <summary>
+        ''' Magick.NET's native library for Linux holds its own GLib, and libgdiplus has already put
+        ''' the system's GLib in the process; loaded first with RTLD_NOW Or RTLD_DEEPBIND, it binds
+        ''' to its own copy, and Magick.NET's later load of the same file gets this handle.
+        ''' </summary>
+        Private Shared ReadOnly MagickLoaded As Boolean = Environment.OSVersion.Platform <> PlatformID.Unix OrElse
+            dlopen(Path.Combine(Path.GetDirectoryName(GetType(RasterCodecs).Assembly.Location), "libMagick.Native-Q8-" & If(RuntimeInformation.ProcessArchitecture = Architecture.Arm64, "arm64", "x64") & ".dll.so"), 2 Or 8) <> IntPtr.Zero
+
+        ''' <summary>Hands the page's pixels and resolution to Magick.NET, which writes the format.</summary>
+        Private Sub WriteWithMagick(page As Bitmap, stream As Stream, format As RasterImageFormat, magick As MagickFormat)
+            If Not MagickLoaded Then Throw New NotSupportedException("Cannot load Magick.NET for format " & format.ToString)
+            ' An icon's directory holds each side in one byte; Magick.NET writes larger pages with a wrong size.
+            If (magick = MagickFormat.Ico OrElse magick = MagickFormat.Cur) AndAlso (page.Width > 256 OrElse page.Height > 256) Then Throw New NotSupportedException(format.ToString & " takes up to 256 x 256 pixels")
+            Using png As New MemoryStream
+                WritePngWithResolution(page, png)
+                png.Position = 0
+                Using image As New MagickImage(png)
+                    ' CALS takes its density from the settings, the other formats from the image.
+                    image.Density = New Density(page.HorizontalResolution, page.VerticalResolution, DensityUnit.PixelsPerInch)
+                    image.Settings.Density = image.Density
+                    If format = RasterImageFormat.BmpRle Then image.Settings.Compression = CompressionMethod.RLE
+                    If magick = MagickFormat.Jpeg Then image.Quality = CUInt(JpegQuality)
+                    Dim bytes = image.ToByteArray(magick)
+                    If magick = MagickFormat.Cur Then
+                        ' Magick.NET writes a cursor as an icon: resource type 2 and a hotspot at 0,0 in place of the planes and bit count.
+                        bytes(2) = 2
+                        Array.Clear(bytes, 10, 4)
+                    End If
+                    stream.Write(bytes, 0, bytes.Length)
+                End Using
+            End Using
         End Sub
 
         ''' <summary>QualityFactor 2 (best) to 255 as a quality of 100 down to 1.</summary>

@@ -149,4 +149,44 @@ Public Class ConvertTests
         Assert.True(form.convert(Source("fax1.tif", 1, 1), output, "convert"))
         Assert.Equal(Compression.CCITTRLE, TiffFiles.Read(output)(0).Compression)
     End Sub
+
+    <Fact>
+    Public Sub AnUnusablePageRangeEndsInTheErrorBoxAndLog()
+        form.TextBoxPageRange.Text = "5-"
+        Dim output = IO.Path.Combine(folder, "beyond.tif")
+        Dim answered = MainWindow.Answer("Error", DialogResult.OK)
+        Assert.False(form.convert(Source("short.tif", 3, 1), output, "convert"))
+        Assert.Contains("Page: 0", answered())
+        Dim log = CStr(GetType(CylaRix.Form1).GetField("logfile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form))
+        Assert.Contains(output, File.ReadAllText(log))
+        Assert.False(File.Exists(output))
+    End Sub
+
+    <Fact>
+    Public Sub OtherFormatsBeyondSystemDrawingAreWrittenOrRefused()
+        Dim choose = Sub(code As String)
+                         MainWindow.Answer(Of CylaRix.FormGraphicsFormats)(Function(dialog) True,
+                             Sub(dialog)
+                                 dialog.ListBoxFormats.SelectedItem = code
+                                 dialog.ButtonOK.PerformClick()
+                             End Sub)
+                         form.ComboBoxGraphicsFormat.SelectedIndex = 0
+                         form.ComboBoxGraphicsFormat.SelectedIndex = 6
+                     End Sub
+        choose("1:     Pcx")
+        Dim output = IO.Path.Combine(folder, "out.pcx")
+        Assert.True(form.convert(Source("pcx.tif", 1, 1), output, "convert"))
+        Using written As New ImageMagick.MagickImage(output)
+            Assert.Equal(ImageMagick.MagickFormat.Pcx, written.Format)
+            Assert.Equal(100, CInt(written.Density.ChangeUnits(ImageMagick.DensityUnit.PixelsPerInch).X))
+            Assert.True(written.GetPixels().GetPixel(50, 15).ToColor().R < 128 And written.GetPixels().GetPixel(50, 35).ToColor().R > 128)
+        End Using
+
+        choose("5:     Cmp")
+        output = IO.Path.Combine(folder, "out.cmp")
+        Dim answered = MainWindow.Answer("Error", DialogResult.OK)
+        form.convert(Source("cmp.tif", 1, 1), output, "convert")
+        Assert.NotNull(answered())
+        Assert.False(File.Exists(output))
+    End Sub
 End Class
