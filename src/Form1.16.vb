@@ -6,7 +6,8 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Finds the skew of the page in bmp from its dark pixels, within 5 degrees either way, and
+    ''' Finds the skew of the page in bmp from the pixels of its minority colour (dark on a light
+    ''' page, light on an inverted one), within 5 degrees either way, and
     ''' turns bmp straight on a white page of the same size and resolution. Returns "yes" when bmp
     ''' was changed; "" leaves it as it was.
     ''' </summary>
@@ -15,8 +16,8 @@ Partial Public Class Form1
             Dim w As Integer = bmp.Width
             Dim h As Integer = bmp.Height
             Dim step1 As Integer = Math.Max(1, Math.Min(w, h) \ 800)
-            Dim xs As New List(Of Integer)
-            Dim ys As New List(Of Integer)
+            Dim points As New List(Of Point)
+            Dim others As New List(Of Point)
             ' The page is read as 32-bit pixels, whatever its own depth.
             Using page As New Bitmap(bmp)
                 Dim locked As BitmapData = page.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
@@ -25,16 +26,18 @@ Partial Public Class Form1
                     Marshal.Copy(locked.Scan0 + y * locked.Stride, row, 0, locked.Stride)
                     For x As Integer = 0 To w - 1 Step step1
                         If CInt(row(x * 4)) + row(x * 4 + 1) + row(x * 4 + 2) < 384 Then
-                            xs.Add(x)
-                            ys.Add(y)
+                            points.Add(New Point(x, y))
+                        Else
+                            others.Add(New Point(x, y))
                         End If
                     Next
                 Next
                 page.UnlockBits(locked)
             End Using
-            If xs.Count < 10 Then Return ""
+            If others.Count < points.Count Then points = others
+            If points.Count < 10 Then Return ""
 
-            ' The angle whose rows of dark pixels are the most sharply bunched is the skew: the
+            ' The angle whose rows of these pixels are the most sharply bunched is the skew: the
             ' sum of the squared counts per row peaks when the text lines lie along the rows.
             Dim bestangle As Double = 0
             Dim bestscore As Double = -1
@@ -43,8 +46,8 @@ Partial Public Class Form1
                 Dim a As Double = tenths / 10 * Math.PI / 180
                 Dim s As Double = Math.Sin(a), c As Double = Math.Cos(a)
                 Array.Clear(bins, 0, bins.Length)
-                For i As Integer = 0 To xs.Count - 1
-                    bins(CInt((ys(i) * c - xs(i) * s) / step1) + w) += 1
+                For Each p In points
+                    bins(CInt((p.Y * c - p.X * s) / step1) + w) += 1
                 Next
                 Dim score As Double = 0
                 For Each n In bins

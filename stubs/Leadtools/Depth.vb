@@ -25,11 +25,23 @@ Namespace Leadtools
             Dim from As New PixelBuffer(source)
             If bits <= 8 Then target.Palette = PaletteFor(target.Palette, bits, sourceBits <= 8 AndAlso IsGrey(from.Palette))
             Dim into As New PixelBuffer(target)
+            ' Floyd-Steinberg error diffusion to 1 bit: what a pixel misses of its grey is handed on
+            ' to the pixels right of and below it, so greys survive as dots; black and white stay.
+            Dim spread(1, source.Width + 1) As Double
             For y = 0 To source.Height - 1
+                For i = 0 To source.Width + 1
+                    spread((y + 1) Mod 2, i) = 0
+                Next
                 For x = 0 To source.Width - 1
                     Dim c = from.GetColor(x, y)
                     If bits = 1 Then
-                        into.SetValue(x, y, If(c.R * 0.299 + c.G * 0.587 + c.B * 0.114 >= 128, 1, 0))
+                        Dim level = c.R * 0.299 + c.G * 0.587 + c.B * 0.114 + spread(y Mod 2, x + 1)
+                        Dim miss = If(level >= 128, level - 255, level)
+                        into.SetValue(x, y, If(level >= 128, 1, 0))
+                        spread(y Mod 2, x + 2) += miss * 7 / 16
+                        spread((y + 1) Mod 2, x) += miss * 3 / 16
+                        spread((y + 1) Mod 2, x + 1) += miss * 5 / 16
+                        spread((y + 1) Mod 2, x + 2) += miss / 16
                     Else
                         into.SetValue(x, y, into.ValueOf(c))
                     End If

@@ -101,12 +101,14 @@ Namespace Leadtools
                 If origin Is Nothing OrElse widthSource <= 0 OrElse heightSource <= 0 Then Return 0
                 from = New PixelBuffer(origin.Bitmap)
             End If
+            ' WHITENESS writes the destination's white: on an indexed page, the palette entry nearest white.
+            Dim white = into.ValueOf(Color.White)
             Dim direct = from IsNot Nothing AndAlso from.Bits = into.Bits AndAlso (into.Bits > 8 OrElse from.Palette.SequenceEqual(into.Palette))
             For dy = Math.Max(0, y) To Math.Min(into.Height, y + height) - 1
                 Dim sy = ySource + CInt(Math.Floor((dy - y) * CDbl(heightSource) / height))
                 If from IsNot Nothing AndAlso (sy < 0 OrElse sy >= from.Height) Then Continue For
                 For dx = Math.Max(0, x) To Math.Min(into.Width, x + width) - 1
-                    Dim value = into.AllOnes
+                    Dim value = white
                     If from IsNot Nothing Then
                         Dim sx = xSource + CInt(Math.Floor((dx - x) * CDbl(widthSource) / width))
                         If sx < 0 OrElse sx >= from.Width Then Continue For

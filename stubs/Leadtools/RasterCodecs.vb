@@ -478,8 +478,9 @@ Namespace Leadtools.Codecs
                 tif.SetField(TiffTag.IMAGELENGTH, height)
                 tif.SetField(TiffTag.COMPRESSION, compression)
                 tif.SetField(TiffTag.PLANARCONFIG, PlanarConfig.CONTIG)
-                tif.SetField(TiffTag.XRESOLUTION, page.HorizontalResolution)
-                tif.SetField(TiffTag.YRESOLUTION, page.VerticalResolution)
+                ' The toolkit's resolution is a whole number; the in-memory PNG's dots per metre are not.
+                tif.SetField(TiffTag.XRESOLUTION, CSng(Math.Round(page.HorizontalResolution)))
+                tif.SetField(TiffTag.YRESOLUTION, CSng(Math.Round(page.VerticalResolution)))
                 tif.SetField(TiffTag.RESOLUTIONUNIT, ResUnit.INCH)
                 If format = RasterImageFormat.CcittGroup32Dim Then tif.SetField(TiffTag.T4OPTIONS, Group3Opt.ENCODING2D)
                 If Options.Raw.Save.ReverseBits Then tif.SetField(TiffTag.FILLORDER, FillOrder.LSB2MSB)

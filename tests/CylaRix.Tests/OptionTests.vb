@@ -119,7 +119,7 @@ Public Class OptionTests
         CylaRix.specs(9, 9) = "Draft"
         Options.Choose(form, 9)
         Dim page = Convert(1, AddressOf Square)
-        Assert.Equal(100, CInt(page.XResolution))
+        Assert.Equal(100.0F, page.XResolution)
         Dim red = 0
         For y = 0 To 59
             For x = 0 To page.Width - 1
@@ -162,14 +162,16 @@ Public Class OptionTests
     End Sub
 
     <Fact>
-    Public Sub DeskewStraightensAPageTurnedByThreeDegrees()
-        PreProcess(False, True, False, False)
-        Options.Choose(form, 0)
-        Dim slope = Math.Tan(3 * Math.PI / 180)
-        Dim page = Convert(1, Function(p, x, y) If(((y - 150) - slope * (x - 200)) Mod 60 < 8 And y > 40 And y < 260 And x > 40 And x < 360, Color.Black, Color.White))
-        Dim firstDark = Function(x As Integer) Enumerable.Range(100, 80).First(Function(y) page.IsDark(x, y))
-        Assert.True(Math.Abs(firstDark(80) - firstDark(320)) <= 3, firstDark(80) & " " & firstDark(320))
-        Assert.Equal(100, CInt(page.XResolution))
+    Public Sub DeskewStraightensAPageTurnedByThreeDegreesAlsoAfterInvert()
+        For Each invert In {False, True}
+            PreProcess(invert, True, False, False)
+            Options.Choose(form, 0)
+            Dim slope = Math.Tan(3 * Math.PI / 180)
+            Dim page = Convert(1, Function(p, x, y) If((((y - 150) - slope * (x - 200)) Mod 60 + 60) Mod 60 < 3 And y > 40 And y < 260 And x > 40 And x < 360, Color.Black, Color.White))
+            Dim firstLine = Function(x As Integer) Enumerable.Range(100, 80).First(Function(y) page.IsDark(x, y) Xor invert)
+            Assert.True(Math.Abs(firstLine(80) - firstLine(320)) <= 3, invert & ": " & firstLine(80) & " " & firstLine(320))
+            Assert.Equal(100.0F, page.XResolution)
+        Next
     End Sub
 
     <Fact>
@@ -191,5 +193,45 @@ Public Class OptionTests
         form.ComboBoxTiffCompression.SelectedIndex = 3
         Assert.True(form.convert(source, output, "convert"))
         Assert.Equal(2, TiffFiles.Read(output).Count)
+    End Sub
+
+    <Fact>
+    Public Sub StripsThatShiftUncoversOrBordersClearAreWhiteOnOneBitPages()
+        CylaRix.specs(1, 0) = "1"
+        CylaRix.specs(5, 0) = Units(50) : CylaRix.specs(5, 1) = "0"
+        Options.Choose(form, 1, 5)
+        Assert.False(Convert(1, Function(p, x, y) Color.White).IsDark(20, 200), "strip uncovered after Rotation")
+
+        Options.Choose(form)
+        Dim lzw = IO.Path.Combine(folder, "lzw.tif"), output = IO.Path.Combine(folder, "borders.tif")
+        Convert(1, Function(p, x, y) Color.White)
+        Assert.True(form.convert(IO.Path.Combine(folder, "in.tif"), lzw, "convert"))
+        For i = 0 To 3
+            CylaRix.specs(3, i) = Units(20)
+        Next
+        Options.Choose(form, 3)
+        Assert.True(form.convert(lzw, output, "convert"))
+        Dim page = TiffFiles.Read(output)(0)
+        Assert.True(page.Compression = BitMiracle.LibTiff.Classic.Compression.LZW And Not page.IsDark(5, 5), "cleared border of an LZW page")
+    End Sub
+
+    <Fact>
+    Public Sub WatermarkAfterResamplingSurvivesTheReductionToOneBitAtTheExactResolution()
+        CylaRix.specs(2, 0) = "200" : CylaRix.specs(2, 1) = "200" : CylaRix.specs(2, 2) = "False" : CylaRix.specs(2, 3) = "0"
+        CylaRix.specs(10, 0) = "0" : CylaRix.specs(10, 1) = "0" : CylaRix.specs(10, 2) = "False" : CylaRix.specs(10, 3) = "DRAFT"
+        Options.Choose(form, 2, 10)
+        Dim source = IO.Path.Combine(folder, "g4.tif"), output = IO.Path.Combine(folder, "marked.tif")
+        TiffFiles.Write(source, 1, 400, 300, 1, Function(p, x, y) Color.White)
+        Assert.True(form.convert(source, output, "convert"))
+        Dim page = TiffFiles.Read(output)(0)
+        Assert.True(page.Compression = BitMiracle.LibTiff.Classic.Compression.CCITTFAX4 And page.Bits = 1 And page.Width = 800)
+        Assert.Equal(200.0F, page.XResolution)
+        Dim dark = 0
+        For y = 0 To page.Height - 1
+            For x = 0 To page.Width - 1
+                If page.IsDark(x, y) Then dark += 1
+            Next
+        Next
+        Assert.True(dark > 1000, dark & " dark pixels")
     End Sub
 End Class
