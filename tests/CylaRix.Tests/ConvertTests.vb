@@ -189,4 +189,18 @@ Public Class ConvertTests
         Assert.NotNull(answered())
         Assert.False(File.Exists(output))
     End Sub
+
+    <Fact>
+    Public Sub ARunPostsTheCorruptFileToTheErrorLogAndWritesTheGoodOne()
+        Dim corrupt = IO.Path.Combine(folder, "corrupt.tif"), output = TiffFiles.NewFolder
+        File.WriteAllBytes(corrupt, {&H49, &H49, 42, 0, 8, 0, 0, 0, 255, 255})
+        main.Pick(corrupt, Source("good.tif", 1, 1))
+        main.SetField("destfolder_orig", output & IO.Path.DirectorySeparatorChar)
+        Dim posted = MainWindow.Answer("Error Log", DialogResult.OK)
+        form.run()
+        Assert.NotNull(posted())
+        Dim log = CStr(GetType(CylaRix.Form1).GetField("logfile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form))
+        Assert.Contains(corrupt, File.ReadAllText(log))
+        Assert.Equal({"good.tif"}, Directory.GetFiles(output).Select(AddressOf IO.Path.GetFileName))
+    End Sub
 End Class

@@ -84,4 +84,27 @@ Public Class DialogTests
         GetType(Control).GetMethod("OnMouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(icons(10), {EventArgs.Empty})
         Assert.Equal("DRAFT", main.Form.LabelStatus.Text)
     End Sub
+
+    <Fact>
+    Public Sub TemplateKeepsTheSettingsAndRowsAndAFileThatIsNoTemplateIsRefused()
+        Dim template = IO.Path.Combine(folder, "template.xml"), other = IO.Path.Combine(folder, "other.xml")
+        CylaRix.specs(1, 0) = "1" : CylaRix.specs(1, 9) = "1"
+        CylaRix.specs(10, 0) = "0" : CylaRix.specs(10, 1) = "0" : CylaRix.specs(10, 2) = "False" : CylaRix.specs(10, 3) = "DRAFT"
+        Options.Choose(main.Form, 1, 10)
+        MainWindow.AnswerFileDialog(template)
+        main.Form.CreateTemplateToolStripMenuItem.PerformClick()
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.Form.LinkLabel4, {New LinkLabelLinkClickedEventArgs(main.Form.LinkLabel4.Links(0))})
+        Dim status = CType(GetType(CylaRix.Form1).GetField("f_status", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main.Form), Boolean())
+        Assert.True(CylaRix.specs(10, 3) = "" And Not status.Contains(True))
+        MainWindow.AnswerFileDialog(template)
+        main.Form.OpenTemplateToolStripMenuItem.PerformClick()
+        Assert.True(CylaRix.specs(1, 0) = "1" And CylaRix.specs(10, 3) = "DRAFT")
+        Assert.Equal({1, 10}, Enumerable.Range(0, 11).Where(Function(row) status(row)))
+
+        File.WriteAllText(other, "<settings><colour>red</colour></settings>")
+        Dim refused = MainWindow.Answer("Error Opening XML File", DialogResult.OK)
+        MainWindow.AnswerFileDialog(other)
+        main.Form.OpenTemplateToolStripMenuItem.PerformClick()
+        Assert.NotNull(refused())
+    End Sub
 End Class

@@ -56,13 +56,7 @@ Public Class FileTests
         Dim picked = Source("b.tif", "a.tif")
         File.WriteAllText(IO.Path.Combine(folder, "doc.pdf"), "%PDF-1.4")
         Dim refused = MainWindow.Answer("Add file", DialogResult.OK)
-        MainWindow.Answer(Of Form)(Function(dialog) dialog.Text.StartsWith("Select files"),
-            Sub(dialog)
-                Dim lists = dialog.Controls.OfType(Of ComboBox).ToList()
-                lists(0).SelectedIndex = 2
-                lists(1).Text = String.Join(" ", {"b.tif", "doc.pdf", "a.tif"}.Select(Function(name) """" & IO.Path.Combine(folder, name) & """"))
-                dialog.Controls.OfType(Of Button).First(Function(button) button.Text = "Open").PerformClick()
-            End Sub)
+        MainWindow.AnswerFileDialog(String.Join(" ", {"b.tif", "doc.pdf", "a.tif"}.Select(Function(name) """" & IO.Path.Combine(folder, name) & """")), 2)
         form.open_initialfiles()
         Assert.Contains("doc.pdf", refused())
         Assert.Equal(2, CylaRix.nrFiles)
@@ -70,6 +64,42 @@ Public Class FileTests
         main.SetField("destfolder_orig", output & IO.Path.DirectorySeparatorChar)
         form.run()
         Assert.Equal({"a.tif", "b.tif"}, Directory.GetFiles(output).Select(AddressOf IO.Path.GetFileName).OrderBy(Function(name) name))
+    End Sub
+
+    <Fact>
+    Public Sub FolderFilterAndSubfoldersDecideTheFilesAndCombineNeedsTwo()
+        Source("a.tif", "b.tif", IO.Path.Combine("sub", "c.tif"))
+        File.WriteAllText(IO.Path.Combine(folder, "note.png"), "")
+        form.FolderBrowserDialog1.SelectedPath = folder
+        CylaRix.selectedfolder = folder & IO.Path.DirectorySeparatorChar
+        form.ComboBoxFilter.SelectedItem = "*.tif"
+        form.CheckBoxSubfolders.Checked = True
+        Assert.Equal({"a.tif", "b.tif", "c.tif"}, CylaRix.filenamearray.Select(AddressOf IO.Path.GetFileName))
+        form.CheckBoxSubfolders.Checked = False
+        Assert.Equal({"a.tif", "b.tif"}, CylaRix.filenamearray.Select(AddressOf IO.Path.GetFileName))
+        Assert.True(form.ButtonOKCombine.Enabled)
+        MainWindow.Answer(Of Form)(Function(box) box.Text = "Filter" AndAlso box.Controls.OfType(Of TextBox).Any,
+            Sub(box)
+                box.Controls.OfType(Of TextBox).First.Text = "a*"
+                box.Controls.OfType(Of Button).First(Function(button) button.Text = "OK").PerformClick()
+            End Sub)
+        form.ComboBoxFilter.SelectedItem = "[other]"
+        Assert.Equal({"a.tif"}, CylaRix.filenamearray.Select(AddressOf IO.Path.GetFileName))
+        Assert.False(form.ButtonOKCombine.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub BackupClearEmptiesTheFolderOnlyAfterTwoYes()
+        Directory.CreateDirectory(CylaRix.backupfolder)
+        File.WriteAllText(IO.Path.Combine(CylaRix.backupfolder, "old.tif"), "")
+        MainWindow.Answer("Delete backup files", DialogResult.No)
+        form.ToolStripMenuItem10.PerformClick()
+        Assert.NotEmpty(Directory.GetFiles(CylaRix.backupfolder))
+        MainWindow.Answer("Delete backup files", DialogResult.Yes, "Do you wish")
+        Dim second = MainWindow.Answer("Delete backup files", DialogResult.Yes, "Just to be sure")
+        form.ToolStripMenuItem10.PerformClick()
+        Assert.NotNull(second())
+        Assert.Empty(Directory.GetFiles(CylaRix.backupfolder))
     End Sub
 
     <Fact>

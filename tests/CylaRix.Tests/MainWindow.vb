@@ -28,6 +28,7 @@ Public Class MainWindow
         Form.ComboBoxColorDepth.SelectedIndex = 0
         CylaRix.selectedfolder = ""
         Form.CheckBoxSubfolders.Checked = False
+        Form.ComboBoxFilter.Text = CylaRix.defaultfilter
         Form.TextBoxPageRange.Text = ""
         Form.TextBoxPageRange2.Text = ""
         Form.CheckBoxMultistrip.Checked = False
@@ -65,15 +66,27 @@ Public Class MainWindow
     ''' Answers the next message box whose caption is given with the given result, from a timer
     ''' that ticks inside its modal loop; the returned function gives its message, Nothing until answered.
     ''' </summary>
-    Public Shared Function Answer(caption As String, result As DialogResult) As Func(Of String)
+    Public Shared Function Answer(caption As String, result As DialogResult, Optional containing As String = "") As Func(Of String)
         Dim message As String = Nothing
-        Answer(Of Form)(Function(open) open.GetType.Name = "MessageBoxForm" AndAlso open.Text = caption,
+        Dim text = Function(open As Form) CStr(open.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(open))
+        Answer(Of Form)(Function(open) open.GetType.Name = "MessageBoxForm" AndAlso open.Text = caption AndAlso text(open).Contains(containing),
                         Sub(open)
-                            message = CStr(open.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(open))
+                            message = text(open)
                             open.DialogResult = result
                         End Sub)
         Return Function() message
     End Function
+
+    ''' <summary>Answers the next file dialog as a user does: a file type (0-based, -1 keeps it), the name typed in, then Open or Save.</summary>
+    Public Shared Sub AnswerFileDialog(name As String, Optional fileType As Integer = -1)
+        Answer(Of Form)(Function(dialog) dialog.GetType.Name = "DialogForm",
+            Sub(dialog)
+                Dim boxes = dialog.Controls.OfType(Of ComboBox).ToList()
+                If fileType >= 0 Then boxes(0).SelectedIndex = fileType
+                boxes(1).Text = name
+                dialog.Controls.OfType(Of Button).First(Function(button) button.Text = "Open" OrElse button.Text = "Save").PerformClick()
+            End Sub)
+    End Sub
 
     ''' <summary>Acts once on the next shown form of type T that matches, from a timer that ticks inside its modal loop.</summary>
     Public Shared Sub Answer(Of T As Form)(matches As Func(Of T, Boolean), act As Action(Of T))

@@ -47,4 +47,54 @@ Public Class MainWindowTests
         Dim guide = IO.Path.Combine(Application.StartupPath, "CylaRix_user_guide.pdf")
         Assert.Equal({"1:" & guide, "1:" & last, "1:http://vendor.example/faq/reformat.html"}, File.ReadAllLines(opened).OrderBy(Function(line) line <> "1:" & guide).ThenBy(Function(line) line.StartsWith("1:http")))
     End Sub
+
+    ''' <summary>Starts the program again (a new main window reads the settings files), then puts the first window and the file back.</summary>
+    Private Sub Restart(settings As String, check As Action(Of CylaRix.Form1))
+        Dim kept = If(File.Exists(settings), File.ReadAllText(settings), Nothing)
+        Try
+            Using restarted As New CylaRix.Form1
+                restarted.Show()
+                check(restarted)
+            End Using
+        Finally
+            If kept Is Nothing Then File.Delete(settings) Else File.WriteAllText(settings, kept)
+            CylaRix.frmMain = main.Form
+            CylaRix.demoversion = True
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AMadeUpRegistrationCodeIsStoredAndRefusedAtTheNextStart()
+        Dim kept = If(File.Exists(CylaRix.setup3), File.ReadAllText(CylaRix.setup3), Nothing)
+        Try
+            MainWindow.Answer(Of Form)(Function(box) box.Text = "Registration" AndAlso box.Controls.OfType(Of TextBox).Any,
+                Sub(box)
+                    box.Controls.OfType(Of TextBox).First.Text = " made-up-code-0123456789abc "
+                    box.Controls.OfType(Of Button).First(Function(button) button.Text = "OK").PerformClick()
+                End Sub)
+            MainWindow.Answer("Registration", DialogResult.OK)
+            main.Form.RegisterToolStripMenuItem1.PerformClick()
+            Assert.Contains("<Lic>MADE-UP-CODE-0123456789ABC</Lic>", File.ReadAllText(CylaRix.setup3))
+            Restart(CylaRix.setup3, Sub(restarted)
+                                        Assert.True(CylaRix.demoversion)
+                                        Assert.EndsWith("DEMO VERSION", restarted.Text)
+                                    End Sub)
+        Finally
+            If kept Is Nothing Then File.Delete(CylaRix.setup3) Else File.WriteAllText(CylaRix.setup3, kept)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClosingKeepsTheLastFolderForTheNextStart()
+        Dim folder = TiffFiles.NewFolder
+        Dim field = GetType(CylaRix.Form1).GetField("openfiledefaultfolder", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Restart(CylaRix.setup2, Sub(first)
+                                    field.SetValue(first, folder)
+                                    first.Close()
+                                    Using second As New CylaRix.Form1
+                                        second.Show()
+                                        Assert.Equal(folder, field.GetValue(second))
+                                    End Using
+                                End Sub)
+    End Sub
 End Class
