@@ -37,6 +37,13 @@ Public Class FileTests
         form.ToolStripMenuItemBatch.PerformClick()
     End Sub
 
+    ''' <summary>Runs the picked files into the output folder, chosen as the destination folder; the names written.</summary>
+    Private Function RunIntoOutput() As IEnumerable(Of String)
+        main.SetField("destfolder_orig", output & IO.Path.DirectorySeparatorChar)
+        form.run()
+        Return Directory.GetFiles(output).Select(AddressOf IO.Path.GetFileName).OrderBy(Function(name) name)
+    End Function
+
     <Fact>
     Public Sub AnExcludedFileIsShownNoMoreAndLeftOutOfTheRun()
         main.Pick(Source("a.tif", "b.tif", "c.tif"))
@@ -46,9 +53,7 @@ Public Class FileTests
         CylaRix.frmFileList.ButtonExcludeFile.PerformClick()
         CylaRix.frmFileList.Close()
         Assert.Equal(2, CylaRix.nrFiles)
-        main.SetField("destfolder_orig", output & IO.Path.DirectorySeparatorChar)
-        form.run()
-        Assert.Equal({"a.tif", "c.tif"}, Directory.GetFiles(output).Select(AddressOf IO.Path.GetFileName).OrderBy(Function(name) name))
+        Assert.Equal({"a.tif", "c.tif"}, RunIntoOutput())
     End Sub
 
     <Fact>
@@ -61,9 +66,7 @@ Public Class FileTests
         Assert.Contains("doc.pdf", refused())
         Assert.Equal(2, CylaRix.nrFiles)
         Assert.Equal(picked.Reverse, CylaRix.filenamearray.Take(2))
-        main.SetField("destfolder_orig", output & IO.Path.DirectorySeparatorChar)
-        form.run()
-        Assert.Equal({"a.tif", "b.tif"}, Directory.GetFiles(output).Select(AddressOf IO.Path.GetFileName).OrderBy(Function(name) name))
+        Assert.Equal({"a.tif", "b.tif"}, RunIntoOutput())
     End Sub
 
     <Fact>
