@@ -157,7 +157,7 @@ Public Class ConvertTests
         Dim answered = MainWindow.Answer("Error", DialogResult.OK)
         Assert.False(form.convert(Source("short.tif", 3, 1), output, "convert"))
         Assert.Contains("Page: 0", answered())
-        Dim log = CStr(GetType(CylaRix.Form1).GetField("logfile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form))
+        Dim log = CStr(main.GetField("logfile"))
         Assert.Contains(output, File.ReadAllText(log))
         Assert.False(File.Exists(output))
     End Sub
@@ -199,7 +199,7 @@ Public Class ConvertTests
         Dim posted = MainWindow.Answer("Error Log", DialogResult.OK)
         form.run()
         Assert.NotNull(posted())
-        Dim log = CStr(GetType(CylaRix.Form1).GetField("logfile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form))
+        Dim log = CStr(main.GetField("logfile"))
         Assert.Contains(corrupt, File.ReadAllText(log))
         Assert.Equal({"good.tif"}, Directory.GetFiles(output).Select(AddressOf IO.Path.GetFileName))
     End Sub

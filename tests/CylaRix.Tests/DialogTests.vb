@@ -80,7 +80,7 @@ Public Class DialogTests
                 dialog.ButtonOK.PerformClick()
             End Sub)
         main.Form.openform(10)
-        Dim icons = CType(GetType(CylaRix.Form1).GetField("f", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main.Form), PictureBox())
+        Dim icons = CType(main.GetField("f"), PictureBox())
         GetType(Control).GetMethod("OnMouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(icons(10), {EventArgs.Empty})
         Assert.Equal("DRAFT", main.Form.LabelStatus.Text)
     End Sub
@@ -94,7 +94,7 @@ Public Class DialogTests
         MainWindow.AnswerFileDialog(template)
         main.Form.CreateTemplateToolStripMenuItem.PerformClick()
         GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.Form.LinkLabel4, {New LinkLabelLinkClickedEventArgs(main.Form.LinkLabel4.Links(0))})
-        Dim status = CType(GetType(CylaRix.Form1).GetField("f_status", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main.Form), Boolean())
+        Dim status = CType(main.GetField("f_status"), Boolean())
         Assert.True(CylaRix.specs(10, 3) = "" And Not status.Contains(True))
         MainWindow.AnswerFileDialog(template)
         main.Form.OpenTemplateToolStripMenuItem.PerformClick()

@@ -53,6 +53,11 @@ Public Class MainWindow
         GetType(CylaRix.Form1).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Form, value)
     End Sub
 
+    ''' <summary>One of Form1's private fields, as the program's own code left it.</summary>
+    Public Function GetField(name As String) As Object
+        Return GetType(CylaRix.Form1).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form)
+    End Function
+
     ''' <summary>Selects files as the file selection button does.</summary>
     Public Sub Pick(ParamArray files As String())
         CylaRix.filenamearray = files

@@ -48,7 +48,7 @@ Public Class MainWindowTests
         Assert.Equal({"1:" & guide, "1:" & last, "1:http://vendor.example/faq/reformat.html"}, File.ReadAllLines(opened).OrderBy(Function(line) line <> "1:" & guide).ThenBy(Function(line) line.StartsWith("1:http")))
     End Sub
 
-    ''' <summary>Starts the program again (a new main window reads the settings files), then puts the first window and the file back.</summary>
+    ''' <summary>Starts the program again (a new main window reads the settings files), then puts the first window and the settings file back.</summary>
     Private Sub Restart(settings As String, check As Action(Of CylaRix.Form1))
         Dim kept = If(File.Exists(settings), File.ReadAllText(settings), Nothing)
         Try
@@ -65,23 +65,21 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub AMadeUpRegistrationCodeIsStoredAndRefusedAtTheNextStart()
-        Dim kept = If(File.Exists(CylaRix.setup3), File.ReadAllText(CylaRix.setup3), Nothing)
-        Try
-            MainWindow.Answer(Of Form)(Function(box) box.Text = "Registration" AndAlso box.Controls.OfType(Of TextBox).Any,
-                Sub(box)
-                    box.Controls.OfType(Of TextBox).First.Text = " made-up-code-0123456789abc "
-                    box.Controls.OfType(Of Button).First(Function(button) button.Text = "OK").PerformClick()
-                End Sub)
-            MainWindow.Answer("Registration", DialogResult.OK)
-            main.Form.RegisterToolStripMenuItem1.PerformClick()
-            Assert.Contains("<Lic>MADE-UP-CODE-0123456789ABC</Lic>", File.ReadAllText(CylaRix.setup3))
-            Restart(CylaRix.setup3, Sub(restarted)
+        Restart(CylaRix.setup3, Sub(first)
+                                    MainWindow.Answer(Of Form)(Function(box) box.Text = "Registration" AndAlso box.Controls.OfType(Of TextBox).Any,
+                                        Sub(box)
+                                            box.Controls.OfType(Of TextBox).First.Text = " made-up-code-0123456789abc "
+                                            box.Controls.OfType(Of Button).First(Function(button) button.Text = "OK").PerformClick()
+                                        End Sub)
+                                    MainWindow.Answer("Registration", DialogResult.OK)
+                                    first.RegisterToolStripMenuItem1.PerformClick()
+                                    Assert.Contains("<Lic>MADE-UP-CODE-0123456789ABC</Lic>", File.ReadAllText(CylaRix.setup3))
+                                    Using second As New CylaRix.Form1
+                                        second.Show()
                                         Assert.True(CylaRix.demoversion)
-                                        Assert.EndsWith("DEMO VERSION", restarted.Text)
-                                    End Sub)
-        Finally
-            If kept Is Nothing Then File.Delete(CylaRix.setup3) Else File.WriteAllText(CylaRix.setup3, kept)
-        End Try
+                                        Assert.EndsWith("DEMO VERSION", second.Text)
+                                    End Using
+                                End Sub)
     End Sub
 
     <Fact>
