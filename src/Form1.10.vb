@@ -16,6 +16,8 @@ Partial Public Class Form1
     Public Function convert_annotation(ByVal outputfile As String, ByVal nrpages As Integer, ByVal pagenumber As Integer) As String
 
         Try
+            ' The form's g may still hold the graphics of an earlier call, already disposed.
+            g = Nothing
 
             Dim b As System.Drawing.SolidBrush
             Dim c As System.Drawing.Color
@@ -199,13 +201,13 @@ Partial Public Class Form1
                     Case 14
 
                 End Select
-                g.ResetTransform()
-                g.Dispose()
             End If
+            g.ResetTransform()
+            g.Dispose()
             Return ""
         Catch ex As Exception
-            g.ResetTransform()
             If Not g Is Nothing Then
+                g.ResetTransform()
                 g.Dispose()
             End If
 
@@ -308,17 +310,19 @@ Partial Public Class Form1
             Ln_Txt_Italic = 0
             Ln_Txt_Underline = 0
 
-            TextSize = Val(specs(9, 5))
+            ' The style value holds GDI+ FontStyle flags: 1 bold, 2 italic, 4 underline. Strikeout
+            ' (8) is dropped.
+            TextSize = Val(specs(9, 5)) And 7
             If TextSize >= 4 Then
                 Ln_Txt_Underline = 1
                 TextSize = TextSize - 4
-                If TextSize >= 2 Then
-                    Ln_Txt_Italic = 1
-                    TextSize = TextSize - 2
-                    If TextSize >= 1 Then
-                        Ln_Txt_Weight = 800
-                    End If
-                End If
+            End If
+            If TextSize >= 2 Then
+                Ln_Txt_Italic = 1
+                TextSize = TextSize - 2
+            End If
+            If TextSize >= 1 Then
+                Ln_Txt_Weight = 800
             End If
 
             Ln_Txt_Escapement = 32
@@ -369,8 +373,8 @@ Partial Public Class Form1
 
                 ' Splitting on Cr leaves the Lf of a CrLf at the start of the next line, and
                 ' it is dropped here. An empty element, such as the one after a trailing Cr,
-                ' makes Asc throw, so the call returns the error text.
-                If Asc(mystring.Substring(0)) = 10 Then
+                ' is drawn as an empty line.
+                If mystring.StartsWith(vbLf) Then
                     mystring = mystring.Substring(1)
                 End If
 
@@ -448,8 +452,8 @@ Partial Public Class Form1
 
             Next j
 
-            RasterImage.DeleteLeadDC(h2)
             DeleteObject(SelectObject(h2, Ln_Txt_OldFont))
+            RasterImage.DeleteLeadDC(h2)
             codecs.Dispose()
             RasterCodecs.Shutdown()
             If Not g3 Is Nothing Then
@@ -479,10 +483,10 @@ Partial Public Class Form1
     ''' </summary>
     Public Function convert_watermark() As String
 
+        ' This local g hides the class field g, also in the Catch.
+        Dim g As System.Drawing.Graphics = Nothing
         Try
 
-            ' This local g hides the class field g.
-            Dim g As System.Drawing.Graphics
             Dim mykeytext As String
             Dim myStringSize As SizeF
             Dim myColor As Color
@@ -512,11 +516,11 @@ Partial Public Class Form1
             End If
 
             ' The 56 pt measurement is only a probe. If the scaled text would pass 95% of the
-            ' page width, factor becomes page width over probe width. A 3000 px probe on a
-            ' 2480 px page gives about 0.83, about 59.5 pt.
-            If myStringSize.Width * factor > bmp.Width * 0.95 Then
+            ' page width, factor becomes page width over the probe width at 72 pt. A 3000 px
+            ' probe on a 2480 px page gives about 0.64, about 46 pt.
+            If myStringSize.Width * 72 / 56 * factor > bmp.Width * 0.95 Then
 
-                factor = bmp.Width / myStringSize.Width
+                factor = bmp.Width / (myStringSize.Width * 72 / 56)
 
                 myFont = New Font("Arial", 72 * factor * mystep / 100)
 
@@ -574,11 +578,12 @@ Partial Public Class Form1
 
             g.ResetTransform()
             g.Dispose()
+            myBrush.Dispose() : myPath.Dispose() : myFont.Dispose()
             Return ""
 
         Catch ex As Exception
-            g.ResetTransform()
             If Not g Is Nothing Then
+                g.ResetTransform()
                 g.Dispose()
             End If
             Return "Error with watermark"

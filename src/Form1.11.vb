@@ -66,15 +66,16 @@ Partial Public Class Form1
             End If
 
             ' Graphics.FromImage cannot draw on indexed formats, so pages below 24 bits are saved
-            ' as a 24-bit BMP and loaded into a GDI+ bitmap.
+            ' as a 24-bit BMP and loaded into a GDI+ bitmap. The stream stays open for the
+            ' bitmap's lifetime, as GDI+ may read from it later.
             If image2.BitsPerPixel < 24 Then
 
                 Dim codecs As New RasterCodecs
                 Dim ms As New MemoryStream
                 codecs.Save(image2, ms, 0, RasterImageFormat.Bmp, 24)
+                codecs.Dispose()
                 bmp = New Bitmap(ms)
                 System.Windows.Forms.Application.DoEvents()
-                ms.Dispose()
             Else
                 bmp = image2.ConvertToGdiPlusImage
 
@@ -263,6 +264,7 @@ Partial Public Class Form1
             Leadtools.Codecs.RasterCodecs.Startup()
             Dim codecs1 As New RasterCodecs
             Dim image1 As RasterImage = codecs1.Load(dummyfile)
+            image1.Dispose()
 
             ' image1 is rebuilt from the bitmap so the picture has a LEAD DC to blit from.
             image1 = New RasterImage(insertbmp)
@@ -271,13 +273,15 @@ Partial Public Class Form1
             Dim dc2 As IntPtr = image1.CreateLeadDC()
 
             'SRCCOPY
-            Dim code As Integer = StretchBlt(dc1, posx, posy, newinsertwidth, newinsertheight, dc2, 0, 0, insertbmp.Width - 1, insertbmp.Height - 1, &HCC0020)
+            Dim code As Integer = StretchBlt(dc1, posx, posy, newinsertwidth, newinsertheight, dc2, 0, 0, insertbmp.Width, insertbmp.Height, &HCC0020)
 
             ' The DCs are deleted before image1 is disposed, since they draw on these images.
             RasterImage.DeleteLeadDC(dc1)
             RasterImage.DeleteLeadDC(dc2)
 
             image1.Dispose()
+            codecs1.Dispose()
+            RasterCodecs.Shutdown()
 
             Return ""
 
@@ -317,7 +321,7 @@ Partial Public Class Form1
 
             newinsertwidth *= dimms
 
-            newinsertheight = (watermarkbmp.Height / watermarkbmp.VerticalResolution) * yres * 0.72
+            newinsertheight = (watermarkbmp.Height / watermarkbmp.VerticalResolution) * yres * 0.72 * dimms
 
             Dim posx As Integer = (image2.Width - newinsertwidth) / 2
             Dim posy As Integer
@@ -341,6 +345,7 @@ Partial Public Class Form1
             Leadtools.Codecs.RasterCodecs.Startup()
             Dim codecs1 As New RasterCodecs
             Dim image1 As RasterImage = codecs1.Load(dummyfile)
+            image1.Dispose()
 
             image1 = New RasterImage(watermarkbmp)
 
@@ -348,12 +353,14 @@ Partial Public Class Form1
             Dim dc2 As IntPtr = image1.CreateLeadDC()
 
             'SRCPAINT
-            Dim code As Integer = StretchBlt(dc1, posx, posy, newinsertwidth, newinsertheight, dc2, 0, 0, watermarkbmp.Width - 1, watermarkbmp.Height - 1, &HEE0086)
+            Dim code As Integer = StretchBlt(dc1, posx, posy, newinsertwidth, newinsertheight, dc2, 0, 0, watermarkbmp.Width, watermarkbmp.Height, &HEE0086)
 
             RasterImage.DeleteLeadDC(dc1)
             RasterImage.DeleteLeadDC(dc2)
 
             image1.Dispose()
+            codecs1.Dispose()
+            RasterCodecs.Shutdown()
 
             Return ""
 
@@ -547,15 +554,17 @@ Partial Public Class Form1
             For y As Integer = stepy To bmp.Height - stepy Step stepy2
                 For x As Integer = stepx To bmp.Width - stepx Step stepx2
 
-                    p = y * bmpData.Stride + x * bytesPerPixel
+                    ' Packed formats hold 8 / bpp pixels in a byte.
+                    p = y * bmpData.Stride + If(bpp < 24, x * bpp \ 8, x * bytesPerPixel)
 
                     c = Color.FromArgb(Marshal.ReadInt32(bmpData.Scan0, p + 0))
+                    If bpp = 8 Then c = bmp.Palette.Entries(Marshal.ReadByte(bmpData.Scan0, p))
 
                     Dim coloralfa As Integer = c.ToArgb
 
                     If bpp = 1 Then
 
-                        If coloralfa = 0 Then
+                        If (Marshal.ReadByte(bmpData.Scan0, p) And (&H80 >> (x Mod 8))) = 0 Then
                             noisecount = noisecount + 1
 
                         End If

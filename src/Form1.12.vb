@@ -137,6 +137,7 @@ Partial Public Class Form1
             Dim imageinfo = myCodecs.GetInformation(filename, True, pg + 1)
             Dim myRasterImage As RasterImage = myCodecs.Load(filename)
             bmpview = myRasterImage.ConvertToGdiPlusImage()
+            myRasterImage.Dispose()
 
             intXresolution = bmpview.HorizontalResolution
             intYresolution = bmpview.VerticalResolution
@@ -322,25 +323,25 @@ Partial Public Class Form1
 
         pos = txt.ToLower.IndexOf("[p]", 1)
         If pos > 0 Then
-            before = Mid(txt, 1, pos - 1)
+            before = Mid(txt, 1, pos)
             after = Mid(txt, pos + 4)
-            txt = before + Str(p) + after
+            txt = before + CStr(p) + after
         End If
 
         pos = txt.ToLower.IndexOf("[pp]", 1)
         If pos > 0 Then
-            before = Mid(txt, 1, pos - 1)
+            before = Mid(txt, 1, pos)
             after = Mid(txt, pos + 5)
-            txt = before + Str(nrpages) + after
+            txt = before + CStr(nrpages) + after
         End If
 
         pos = txt.ToLower.IndexOf("[d]", 1)
         If pos > 0 Then
-            before = Mid(txt, 1, pos - 1)
+            before = Mid(txt, 1, pos)
             after = Mid(txt, pos + 4)
             dummy = Now.ToString("d") 'zum Beispiel 6.3.2015
             datestring = dummy
-            txt = before + " " + datestring + after
+            txt = before + datestring + after
         End If
 
         pos = txt.ToUpper.IndexOf("[F", 1)
@@ -355,34 +356,34 @@ Partial Public Class Form1
             dummy = StrReverse(Mid(dummy, pos1 + 1))
             pos = txt.ToUpper.IndexOf("[F]", 1)
             If pos > 0 Then
-                before = Mid(txt, 1, pos - 1)
+                before = Mid(txt, 1, pos)
                 after = Mid(txt, pos + 4)
                 If txt.IndexOf("[F", 1) > 0 Then
-                    txt = before + " " + strFilenamewoext.ToUpper + after
+                    txt = before + strFilenamewoext.ToUpper + after
                 Else
-                    txt = before + " " + strFilenamewoext + after
+                    txt = before + strFilenamewoext + after
                 End If
             End If
 
             pos = txt.ToUpper.IndexOf("[FF]", 1)
             If pos > 0 Then
-                before = Mid(txt, 1, pos - 1)
+                before = Mid(txt, 1, pos)
                 after = Mid(txt, pos + 5)
                 If txt.IndexOf("[F", 1) > 0 Then
-                    txt = before + " " + strFilenamewoext.ToUpper + ext.ToUpper + after
+                    txt = before + strFilenamewoext.ToUpper + ext.ToUpper + after
                 Else
-                    txt = before + " " + strFilenamewoext + ext + after
+                    txt = before + strFilenamewoext + ext + after
                 End If
             End If
 
             pos = txt.ToUpper.IndexOf("[FFF]", 1)
             If pos > 0 Then
-                before = Mid(txt, 1, pos - 1)
+                before = Mid(txt, 1, pos)
                 after = Mid(txt, pos + 6)
                 If txt.IndexOf("[F", 1) > 0 Then
-                    txt = before + " " + dummy.ToUpper + strFilenamewoext.ToUpper + ext.ToUpper + after
+                    txt = before + dummy.ToUpper + strFilenamewoext.ToUpper + ext.ToUpper + after
                 Else
-                    txt = before + " " + dummy + strFilenamewoext + ext + after
+                    txt = before + dummy + strFilenamewoext + ext + after
                 End If
             End If
 
@@ -430,9 +431,10 @@ Partial Public Class Form1
     End Sub
     Public Sub createwatermarkbitmap(ByVal watermarktext As String, ByVal type As String)
         Dim dummy As String
+        Dim g As Graphics = Nothing
         Try
             RasterCodecs.Startup()
-            Dim g As Graphics = Me.CreateGraphics()
+            g = Me.CreateGraphics()
 
             Dim bmp As Bitmap = Nothing
             Dim font As Font = New Font("Arial", 96)
@@ -441,6 +443,7 @@ Partial Public Class Form1
 
             bmp = New Bitmap(sizeF.Width, sizeF.Height, Imaging.PixelFormat.Format24bppRgb)
 
+            g.Dispose()
             g = Graphics.FromImage(bmp)
 
             g.Clear(Color.White)
@@ -464,7 +467,7 @@ Partial Public Class Form1
 
             Dim myCodecs As New Leadtools.Codecs.RasterCodecs
             Dim myRasterImage As RasterImage = myCodecs.Load(dummyfile)
-
+            myRasterImage.Dispose()
 
             myRasterImage = New RasterImage(bmp)
             dummy = IO.Path.Combine(tempfolder, "Watermark.png")

@@ -515,9 +515,11 @@ Partial Public Class Form1
                     ' Width - 1 and Height - 1 keep the 1-pixel border inside the button, because
                     ' DrawRectangle covers width + 1 pixels.
                     e.Graphics.DrawRectangle(p1, New Rectangle(0, 0, Me.ButtonMenuFile.Width - 1, Me.ButtonMenuFile.Height - 1))
+                    p1.Dispose()
                 Else
                     Dim p1 As New Pen(Color.FromArgb(255, 12, 95, 161), 1.0F)
                     e.Graphics.DrawRectangle(p1, New Rectangle(0, 0, Me.ButtonMenuFile.Width - 1, Me.ButtonMenuFile.Height - 1))
+                    p1.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -552,9 +554,11 @@ Partial Public Class Form1
                 If bdr1 = True Then
                     Dim p1 As New Pen(Color.FromArgb(255, 15, 175, 250), 1.0F)
                     e.Graphics.DrawRectangle(p1, New Rectangle(0, 0, Me.ButtonMenuoptions.Width - 1, Me.ButtonMenuoptions.Height - 1))
+                    p1.Dispose()
                 Else
                     Dim p1 As New Pen(Color.FromArgb(255, 12, 95, 161), 1.0F)
                     e.Graphics.DrawRectangle(p1, New Rectangle(0, 0, Me.ButtonMenuoptions.Width - 1, Me.ButtonMenuoptions.Height - 1))
+                    p1.Dispose()
                 End If
             End If
         Catch ex As Exception

@@ -50,10 +50,12 @@ Partial Public Class Form1
                     ' Width - 1 and Height - 1 keep the one-pixel border inside the client area; a
                     ' full-size rectangle would lose its right and bottom edges.
                     e.Graphics.DrawRectangle(myPen1, New Rectangle(0, 0, ButtonMenuHelp.Width - 1, ButtonMenuHelp.Height - 1))
+                    myPen1.Dispose()
                 Else
                     Dim myPen2 As Pen
                     myPen2 = New Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 1)
                     e.Graphics.DrawRectangle(myPen2, New Rectangle(0, 0, ButtonMenuHelp.Width - 1, ButtonMenuHelp.Height - 1))
+                    myPen2.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -92,10 +94,12 @@ Partial Public Class Form1
                     Dim myPen1 As Pen
                     myPen1 = New Pen(System.Drawing.Color.FromArgb(255, 15, 175, 250), 1)
                     e.Graphics.DrawRectangle(myPen1, New Rectangle(0, 0, ButtonMenuSetup.Width - 1, ButtonMenuSetup.Height - 1))
+                    myPen1.Dispose()
                 Else
                     Dim myPen2 As Pen
                     myPen2 = New Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 1)
                     e.Graphics.DrawRectangle(myPen2, New Rectangle(0, 0, ButtonMenuSetup.Width - 1, ButtonMenuSetup.Height - 1))
+                    myPen2.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -131,10 +135,12 @@ Partial Public Class Form1
                     Dim myPen1 As Pen
                     myPen1 = New Pen(System.Drawing.Color.FromArgb(255, 15, 175, 250), 1)
                     e.Graphics.DrawRectangle(myPen1, New Rectangle(0, 0, ButtonMenuTemplates.Width - 1, ButtonMenuTemplates.Height - 1))
+                    myPen1.Dispose()
                 Else
                     Dim myPen2 As Pen
                     myPen2 = New Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 1)
                     e.Graphics.DrawRectangle(myPen2, New Rectangle(0, 0, ButtonMenuTemplates.Width - 1, ButtonMenuTemplates.Height - 1))
+                    myPen2.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -278,6 +284,8 @@ Partial Public Class Form1
                 Cursor = Cursors.Default
             Catch ex As Exception
                 Cursor = Cursors.Default
+                view_codec.Dispose()
+                RasterCodecs.Shutdown()
                 Return False
             End Try
             view_codec.Dispose()
@@ -290,6 +298,9 @@ Partial Public Class Form1
                 ButtonPageNext.Enabled = True
             End If
 
+            ' The previous page's bitmap and thumbnail are released as they are replaced.
+            If Not view_bmp Is Nothing Then view_bmp.Dispose()
+            If Not PictureBox1.Image Is Nothing Then PictureBox1.Image.Dispose()
             view_bmp = view_image.ConvertToGdiPlusImage
 
             Dim ratioy As Single
@@ -339,11 +350,11 @@ Partial Public Class Form1
             ' In preview mode the label is cleared instead of showing a path.
             If preview = False Then
                 ' Keeps the last 80 characters, then cuts at the first backslash so the label
-                ' begins on a folder boundary.
+                ' begins on a folder boundary. Without one the 80 characters are kept.
                 If filename.Length > 80 Then
                     Dim m As String
                     m = filename.Substring(Math.Max(filename.Length - 80, 0))
-                    m = m.Substring(m.IndexOf(IO.Path.DirectorySeparatorChar))
+                    m = m.Substring(Math.Max(m.IndexOf(IO.Path.DirectorySeparatorChar), 0))
                     LabelFile.Text = m + md
                 Else
                     LabelFile.Text = filename + md
@@ -396,15 +407,16 @@ Partial Public Class Form1
         Dim info As CodecsImageInfo
         ' In preview mode the details come from the first page of the preview file, not the page
         ' being viewed.
+        Dim infopage As Integer = view_currentpage
         If preview = True Then
             view_filename = previewfile
-            view_currentpage = 0
+            infopage = 0
         End If
         Try
             Dim inf As String
             inf = ""
             ' The page argument is 1-based, while view_currentpage is 0-based.
-            info = codec.GetInformation(view_filename, True, view_currentpage + 1)
+            info = codec.GetInformation(view_filename, True, infopage + 1)
             inf = "Width:" + vbTab + CStr(info.Width) + ControlChars.CrLf
             inf = inf + "Height:" + vbTab + CStr(info.Height) + ControlChars.CrLf
             inf = inf + "Res X:" + vbTab + CStr(info.XResolution) + ControlChars.CrLf
@@ -419,7 +431,7 @@ Partial Public Class Form1
                 ' The first frame dimension is the page dimension for multipage TIFF, so
                 ' view_currentpage selects the same page the codec reported.
                 Dim dimension As New FrameDimension(img.FrameDimensionsList(0))
-                img.SelectActiveFrame(dimension, view_currentpage)
+                img.SelectActiveFrame(dimension, infopage)
                 Dim items As PropertyItem() = img.PropertyItems
                 Dim fillorder As Integer = 0
                 Dim strip1 As Integer = 0
@@ -469,6 +481,7 @@ Partial Public Class Form1
             End If
             MessageBox.Show(inf, "File information", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
+            MessageBox.Show("Cannot open the file.", "File information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
         codec.Dispose()
         RasterCodecs.Shutdown()

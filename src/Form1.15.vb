@@ -74,9 +74,12 @@ Partial Public Class Form1
                     j = ExtFloodFill(dc1, x, y, refcolornumber, 1)
                     ' The filled pixels live only in the HBITMAP. They must be copied back into
                     ' bmpdraw before DeleteObject frees that handle.
+                    bmpdraw.Dispose()
                     bmpdraw = Bitmap.FromHbitmap(hbitmap)
                 End If
 
+                ' The old brush is selected back so the white one can be deleted.
+                DeleteObject(SelectObject(dc1, b))
                 b = ReleaseDC(0, g)
                 DeleteDC(dc1)
                 b = DeleteObject(hbitmap)

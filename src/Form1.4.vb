@@ -262,9 +262,10 @@ Partial Public Class Form1
                         If customextension <> "" Then
                             If customextension = "getsource" Then
                                 'Convert to same format as the input file.
-                                customextension = Path.GetExtension(tmpFile)
+                                tmpFile = Path.ChangeExtension(tmpFile, Path.GetExtension(tmpFile))
+                            Else
+                                tmpFile = Path.ChangeExtension(tmpFile, customextension)
                             End If
-                            tmpFile = Path.ChangeExtension(tmpFile, customextension)
                         Else
                             If newextension <> "" Then
                                 tmpFile = Path.ChangeExtension(tmpFile, newextension)
@@ -368,7 +369,7 @@ Partial Public Class Form1
                                 Dim lastfolder As String = folders(folders.GetUpperBound(0))
 
                                 'Replace [DIR] with the name of the lowest subfolder.
-                                tmpFile = destfolder_orig & lastfolder
+                                tmpFile = destfile_orig
                                 tmpFile = tmpFile.Replace("[DIR]", lastfolder)
                             Else
                                 If selectedfolder <> "" Then

@@ -124,7 +124,7 @@ Partial Public Class Form1
                     Dim destfilename = Path.GetFileName(destfile_orig)
                     If destfilename.StartsWith("?") Then
                         Dim i As Integer
-                        For i = 0 To destfilename.Length
+                        For i = 0 To destfilename.Length - 1
                             If Not destfilename.Substring(i, 1) = "?" Then Exit For
                         Next i
                         ' combineQlocation is the number of leading question marks. For example,

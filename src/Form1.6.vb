@@ -123,7 +123,7 @@ Partial Public Class Form1
             If ComboBoxTiffCompression.SelectedIndex = 4 Or ComboBoxGraphicsFormat.SelectedIndex = 5 Then
                 MessageBox.Show("Incompatible color depth.", "Tiff compression", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ComboBoxColorDepth.SelectedIndex = 4
-                bits_sel = 4
+                bits_sel = 24
                 Exit Sub
             End If
         End If

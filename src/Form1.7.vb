@@ -45,6 +45,7 @@ Partial Public Class Form1
         Dim filer As String
         Dim array_single_options As Integer()
         Dim scounter As Integer
+        Dim savefailed As Boolean = False
 
         pageMode = CodecsSavePageMode.Replace
         outputfileoriginal = outputfile
@@ -81,6 +82,8 @@ Partial Public Class Form1
                         If preview = False Then
                             typemsg = "Only Tiff files can be multipage.  Please select the 'Split' option."
                             MessageBox.Show(typemsg, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            codecs.Dispose()
+                            RasterCodecs.Shutdown()
                             Return False
                         Else
                             'in preview mode
@@ -90,7 +93,7 @@ Partial Public Class Form1
 
                 If selectedformatcode > 0 Then
                     selbitindex = Array.BinarySearch(array_single_options, selectedformatcode, CaseInsensitiveComparer.Default)
-                    If selbitindex = -1 Then
+                    If selbitindex < 0 Then
                         'selected format is single-page format
                         If preview = False Then
                             ' Answering No stops the whole run. Yes skips only this file.
@@ -116,6 +119,8 @@ Partial Public Class Form1
                                 ToolStripProgressBar2.Visible = False
                                 Me.LabelFile.Text = ""
                                 Application.DoEvents()
+                                codecs.Dispose()
+                                RasterCodecs.Shutdown()
 
                                 Return False
 
@@ -225,6 +230,9 @@ Partial Public Class Form1
                             ToolStripProgressBar1.Visible = False
                             ToolStripProgressBar2.Visible = False
                             Me.LabelFile.Text = ""
+                            If Not image2 Is Nothing Then image2.Dispose() : image2 = Nothing
+                            codecs.Dispose()
+                            RasterCodecs.Shutdown()
 
                             Return False
                         Else
@@ -343,6 +351,9 @@ Partial Public Class Form1
                 ' convert stays in force for that file's later pages.
                 If filer = "" Then
                     filer = "overwrite"
+                    ' A remembered Append answer adds to each later existing file, as the dialog's
+                    ' Append does.
+                    If file_exists_option = "append" AndAlso getfileinfo(outputfile) Then filer = "append"
 
                 End If
 
@@ -432,7 +443,9 @@ Partial Public Class Form1
                         End If
                     Else
                         ' The image loaded for this page is not disposed here. It is released at
-                        ' the top of the next iteration, or in the final cleanup.
+                        ' the top of the next iteration, or in the final cleanup. A dropped page is
+                        ' not counted, so the first saved page still uses pageMode.
+                        combinecount -= 1
                         Continue For
                     End If
                 End If
@@ -542,8 +555,8 @@ Partial Public Class Form1
                 End If
 
                 ' If the save fails at the chosen depth, it is retried with bits 0, which keeps
-                ' the image's own depth. A second failure is logged and shown, and the loop moves
-                ' on to the next page.
+                ' the image's own depth. A second failure is logged and shown, the loop moves on
+                ' to the next page, and the file is reported as not converted.
                 If combinecount = 1 Then
                     Try
                         codecs.Save(image3, outputfile, format, bit, 1, 1, 0, pageMode)
@@ -555,6 +568,7 @@ Partial Public Class Form1
                             logfileposting(errormsg)
                             logfileposted = True
                             MessageBox.Show("Error encountered saving file " + vbCrLf + "Source: " + sourcefilefull + vbCrLf + "Save: " + outputfile + "  " + "Page: " & page_no, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            savefailed = True
 
                         End Try
                     End Try
@@ -571,6 +585,7 @@ Partial Public Class Form1
                             logfileposting(errormsg)
                             logfileposted = True
                             MessageBox.Show("Error encountered saving file " + vbCrLf + "Source: " + sourcefilefull + vbCrLf + "Save: " + outputfile + "  " + "Page: " & page_no, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            savefailed = True
 
                         End Try
                     End Try
@@ -608,7 +623,7 @@ Partial Public Class Form1
             LabelFile.Text = ""
             ' This compares against the last output path. In a split, that is the last numbered
             ' file.
-            If sourcefilefull.ToLower <> outputfile.ToLower Then
+            If sourcefilefull.ToLower <> outputfile.ToLower And Not savefailed Then
                 If preview = False Then
                     deletefile(sourcefilefull)
                 End If
@@ -621,7 +636,7 @@ Partial Public Class Form1
             GC.Collect()
 
             ToolStripMenuItem11.Enabled = True
-            Return True
+            Return Not savefailed
 
         Catch ex As Exception
             GC.Collect()

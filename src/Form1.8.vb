@@ -200,14 +200,15 @@ Partial Public Class Form1
             If conv_type(0) = True Then
                 If specs(0, 0) = True Then
                     ' Below 24 bits the image is saved as a 24-bit BMP and reloaded. GDI+ cannot
-                    ' create a Graphics object on an indexed pixel format.
+                    ' create a Graphics object on an indexed pixel format. Here and below the
+                    ' stream stays open for the bitmap's lifetime, as GDI+ may read from it.
                     If image2.BitsPerPixel < 24 Then
                         ' convert to 24-bit
                         Dim rast As New Leadtools.Codecs.RasterCodecs
                         Dim mms As New MemoryStream
                         rast.Save(image2, mms, 0L, Leadtools.RasterImageFormat.Bmp, 24)
                         bmp = New Bitmap(mms)
-                        mms.Dispose()
+                        rast.Dispose()
                     Else
                         bmp = image2.ConvertToGdiPlusImage
                     End If
@@ -224,7 +225,7 @@ Partial Public Class Form1
                             Dim mms As New MemoryStream
                             rast.Save(image2, mms, 0L, Leadtools.RasterImageFormat.Bmp, 24)
                             bmpdespeck = New Bitmap(mms)
-                            mms.Dispose()
+                            rast.Dispose()
                         Else
                             ' Despeckle works on its own copy, so bmp keeps the flood fill result.
                             bmpdespeck = New Bitmap(bmp)
@@ -240,11 +241,12 @@ Partial Public Class Form1
                     If bmp Is Nothing Then
                         If image2.BitsPerPixel < 24 Then
                             bmp = image2.ConvertToGdiPlusImage
+                            bmp.Dispose()
                             Dim rast As New Leadtools.Codecs.RasterCodecs
                             Dim mms As New MemoryStream
                             rast.Save(image2, mms, 0L, Leadtools.RasterImageFormat.Bmp, 24)
                             bmp = New Bitmap(mms)
-                            mms.Dispose()
+                            rast.Dispose()
                         Else
                             bmp = image2.ConvertToGdiPlusImage
                         End If
@@ -289,11 +291,12 @@ Partial Public Class Form1
                     ' image. Example at 300 dpi: 38, 75 or 150 px for settings 1, 2 and 3.
                     If specs(0, 6) > 0 Then
                         bmp = image2.ConvertToGdiPlusImage
+                        bmp.Dispose()
                         Dim rast As New Leadtools.Codecs.RasterCodecs
                         Dim mms As New MemoryStream
                         rast.Save(image2, mms, 0L, Leadtools.RasterImageFormat.Bmp, 24)
                         bmp = New Bitmap(mms)
-                        mms.Dispose()
+                        rast.Dispose()
                         Dim Thickness1 As Integer = 0
                         Dim hr As Integer = bmp.HorizontalResolution
                         Select Case specs(0, 6)
@@ -359,11 +362,13 @@ Partial Public Class Form1
                 If msg <> "" Then Return msg
             End If
             If conv_type(6) = True Then
+                originalwidth = image2.Width
+                originalheight = image2.Height
                 Dim msg As String = convert_Resize()
                 If msg <> "" Then Return msg
-                ' The ratio uses the size captured before cleanup, crop and the other steps, so it
-                ' reflects all size changes so far. Example: 300 dpi, 2400 px wide before, 1200 px
-                ' after gives 300 / 2400 * 1200 = 150 dpi.
+                ' The ratio uses the size captured just before the resize, so it reflects the
+                ' resize alone. Example: 300 dpi, 2400 px wide before, 1200 px after gives 300 /
+                ' 2400 * 1200 = 150 dpi.
                 If specs(6, 3) And conv_type(6) = True Then
                     Try
                         image2.XResolution = image2.XResolution / originalwidth * image2.Width
@@ -404,7 +409,7 @@ Partial Public Class Form1
                                 gr.Dispose()
                             End If
                         Else
-                            insertbmp = New Bitmap(specs(8, 7))
+                            insertbmp = New Bitmap(specs(8, 7).Trim)
                         End If
                         ' Under libgdiplus a new bitmap, or one read from a BMP file, has no resolution; GDI+ gives it 96 dpi.
                         If insertbmp.HorizontalResolution = 0 Then insertbmp.SetResolution(96, 96)
@@ -431,7 +436,7 @@ Partial Public Class Form1
                             Dim mms As New MemoryStream
                             rast.Save(image2, mms, 0L, Leadtools.RasterImageFormat.Bmp, 24)
                             bmp = New Bitmap(mms)
-                            mms.Dispose()
+                            rast.Dispose()
                         Else
                             bmp = image2.ConvertToGdiPlusImage
                         End If
@@ -480,7 +485,7 @@ Partial Public Class Form1
                             Dim mms As New MemoryStream
                             rast.Save(image2, mms, 0L, Leadtools.RasterImageFormat.Bmp, 24)
                             bmp = New Bitmap(mms)
-                            mms.Dispose()
+                            rast.Dispose()
                         Else
                             bmp = image2.ConvertToGdiPlusImage
                         End If

@@ -24,8 +24,8 @@ Partial Public Class Form1
 
             ' Entries of zero, negative or non-numeric text keep the image's own resolution for
             ' that axis.
-            If Val(specs(2, 0)) > 0 Then dpi_x = CInt(specs(2, 0))
-            If Val(specs(2, 1)) > 0 Then dpi_y = CInt(specs(2, 1))
+            If Val(specs(2, 0)) > 0 Then dpi_x = CInt(Val(specs(2, 0)))
+            If Val(specs(2, 1)) > 0 Then dpi_y = CInt(Val(specs(2, 1)))
 
             ' Nothing is done when neither resolution changes and multiple-of-8 rounding is off.
             If dpi_x = dpi_x_org And dpi_y = dpi_y_org And specs(2, 2) = False Then Return ""
@@ -374,10 +374,10 @@ Partial Public Class Form1
                 Case 0 'topleft
                     Xpos_w = 0
                     Ypos_h = 0
-                Case 1 'topright
+                Case 1 'bottomleft
                     Xpos_w = 0
                     Ypos_h = H_canvas - H_img
-                Case 2 'bottomleft
+                Case 2 'topright
                     Xpos_w = W_canvas - W_img
                     Ypos_h = 0
                 Case 3 'bottomright
@@ -481,7 +481,7 @@ Partial Public Class Form1
                     ' The canvas is whitened first so the strip the shift uncovers ends up white.
                     result = BitBlt(dc, 0, 0, h3.Width, h3.Height, dc3, 0, 0, &HFF0062)
                 End If
-                result = BitBlt(dc, shiftHorizontal, shiftVertical, (h3.Width - 2), h3.Height, dc3, 0, 0, &HCC0020)
+                result = BitBlt(dc, shiftHorizontal, shiftVertical, h3.Width, h3.Height, dc3, 0, 0, &HCC0020)
                 RasterImage.DeleteLeadDC(dc)
                 RasterImage.DeleteLeadDC(dc3)
 
@@ -507,7 +507,7 @@ Partial Public Class Form1
                 dc = image2.CreateLeadDC
 
                 result = BitBlt(dc, 0, 0, resizedBitmap.Width, resizedBitmap.Height, dc, 0, 0, &HFF0062)
-                result = BitBlt(dc, shiftHorizontal, shiftVertical, (h2.Width - 2), h2.Height, dc2, 0, 0, &HCC0020)
+                result = BitBlt(dc, shiftHorizontal, shiftVertical, h2.Width, h2.Height, dc2, 0, 0, &HCC0020)
 
                 RasterImage.DeleteLeadDC(dc)
                 RasterImage.DeleteLeadDC(dc2)

@@ -22,7 +22,7 @@ Partial Public Class FormDialog
     ) Handles ButtonAppend.Click
 
         If CheckBoxDoNotDisplay.Checked Then
-            ModuleMain.file_exists_option = "overwrite"
+            ModuleMain.file_exists_option = "append"
         End If
 
         Me.Tag = "Append"

@@ -24,7 +24,7 @@ Public Class FormHelpAppendPDF
         sHelp = sHelp & "\fs30 Summary \fs20 \par \par "
         ' \li1 indents the paragraph by one twip, which is 1/1440 inch.
         sHelp = sHelp & "\li1 This program will append PDF files, re-arrange and remove pages. \par \par"
-        sHelp = sHelp & "\li1 1. Make sure that none of the affected files are open in other applications."
+        sHelp = sHelp & "\li1 1. Make sure that none of the affected files are open in other applications. \par \par"
 
         sHelp = sHelp & "\li1 2. Make sure that all affected files are safely backed up. Always check the output file after processing. \par \par"
         sHelp = sHelp & "\li1 3. Click on the ‘Select Folder and Files’ button and select one or more files from the folder.  From within a folder, use the CTR to select several files, or use SHIFT to select a range of files.  Alternatively, you can drag-and-drop the files from the Windows Explorer. \par \par"

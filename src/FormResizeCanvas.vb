@@ -60,7 +60,7 @@ Public Class FormResizeCanvas
         ComboBoxAlignment.Items.Add("Top-right)")
         ComboBoxAlignment.Items.Add("Bottom-right)")
         ComboBoxAlignment.Items.Add("Center)")
-        ComboBoxImageSize.SelectedIndex = 0
+        ComboBoxAlignment.SelectedIndex = 0
 
         If metrcs = "centimeters" Then
             LabelWidth.Text = "Width (cm)"
@@ -91,7 +91,7 @@ Public Class FormResizeCanvas
             ' IsNumeric on a single character accepts only digits. A minus sign is also let
             ' through, so negative amounts can be typed.
             If Not IsNumeric(keyText) Then
-                If Not (keyText = "-" Or CBool(separator)) Then
+                If Not (keyText = "-" Or keyText = separator) Then
                     e.Handled = True
                 End If
             End If
@@ -108,7 +108,7 @@ Public Class FormResizeCanvas
             If e.KeyChar = Convert.ToChar(Keys.Back) Then Exit Sub
             keyText = e.KeyChar
             If Not IsNumeric(keyText) Then
-                If Not (keyText = "-" Or CBool(separator)) Then
+                If Not (keyText = "-" Or keyText = separator) Then
                     e.Handled = True
                 End If
             End If

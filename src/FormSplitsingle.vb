@@ -55,10 +55,10 @@ Public Class FormSplitSingle
 
     Private Sub TextBoxSuffix_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxSuffix.TextChanged
         Dim filename As String = ""
-        ' GetFileName throws on invalid path characters; the sample then falls back to a fixed
-        ' name.
+        ' GetFileNameWithoutExtension throws on invalid path characters; the sample then falls
+        ' back to a fixed name.
         Try
-            filename = Path.GetFileName(TextBoxFilename.Text)
+            filename = Path.GetFileNameWithoutExtension(TextBoxFilename.Text)
         Catch ex As Exception
             filename = "myfilename"
         End Try

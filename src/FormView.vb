@@ -97,6 +97,7 @@ Public Class FormView
                 bild.Page = seitennummer
 
                 bmpview = bild.ConvertToGdiPlusImage
+                bild.Dispose()
                 Dim resx As Integer = bmpview.HorizontalResolution
                 Dim resy As Integer = bmpview.VerticalResolution
 
@@ -105,6 +106,7 @@ Public Class FormView
                 frmView.PictureBox1.Width = (bmpview.Width / resx * 100) / 1.2
                 frmView.PictureBox1.Height = (bmpview.Height / resy * 100) / 1.2
 
+                If frmView.PictureBox1.Image IsNot Nothing Then frmView.PictureBox1.Image.Dispose()
                 frmView.PictureBox1.Image = bmpview.GetThumbnailImage(frmView.PictureBox1.Width, frmView.PictureBox1.Height, Nothing, System.IntPtr.Zero)
 
 
@@ -164,18 +166,20 @@ Public Class FormView
 
 
             bmpview = bild.ConvertToGdiPlusImage
+            bild.Dispose()
             Dim resx As Integer = bmpview.HorizontalResolution
             Dim resy As Integer = bmpview.VerticalResolution
 
             frmView.PictureBox1.Width = (bmpview.Width / resx * 100) / 1.2
             frmView.PictureBox1.Height = (bmpview.Height / resy * 100) / 1.2
+            If frmView.PictureBox1.Image IsNot Nothing Then frmView.PictureBox1.Image.Dispose()
             frmView.PictureBox1.Image = bmpview.GetThumbnailImage(frmView.PictureBox1.Width, frmView.PictureBox1.Height, Nothing, IntPtr.Zero)
 
             frmView.ToolStripStatusLabel1.Text = "  Resolution: " & tashneInfo.XResolution & "x" & tashneInfo.YResolution & "  Size: " & tashneInfo.SizeDisk & "  Format: " & tashneInfo.Format.ToString & "  Pages: " & tashneInfo.TotalPages
             RasterCodecs.Shutdown()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Display", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
 
     End Sub
