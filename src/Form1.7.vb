@@ -257,10 +257,11 @@ Partial Public Class Form1
 
                 If saveoptions = False Then
                     If file_exists_option = "" Then
-                        ' The overwrite question is asked for the first page of a convert, for
-                        ' every page of a split (each page has its own file) and for the first
-                        ' page of the first file in a combine. Preview never asks.
-                        If ((combinecount = 1) And meth = "convert") Or meth = "split" Or (meth = "combine" And combinefirstround = True) Then
+                        ' The overwrite question is asked for the first page of a convert (once,
+                        ' also when that page is dropped as blank), for every page of a split
+                        ' (each page has its own file) and for the first page of the first file
+                        ' in a combine. Preview never asks.
+                        If ((combinecount = 1) And meth = "convert" And filer = "") Or meth = "split" Or (meth = "combine" And combinefirstround = True) Then
                             If preview = False Then
                                 If IO.File.Exists(outputfile) Then
                                     frmDialog = New FormDialog

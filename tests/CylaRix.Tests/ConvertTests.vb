@@ -118,6 +118,15 @@ Public Class ConvertTests
             Assert.Equal(answer.Item3, form.convert(Source("two.tif", If(answer.Item3, 1, 2), 1), output, "convert"))
             Assert.Equal(answer.Item2, TiffFiles.Read(output).Count)
         Next
+        MainWindow.Answer(Of CylaRix.FormDialog)(Function(dialog) True,
+            Sub(dialog)
+                dialog.CheckBoxDoNotDisplay.Checked = True
+                dialog.ButtonAppend.PerformClick()
+            End Sub)
+        Dim remembered = {form.convert(Source("two.tif", 1, 1), output, "convert"), form.convert(Source("two.tif", 1, 1), output, "convert")}
+        CylaRix.file_exists_option = ""
+        Assert.Equal({True, True}, remembered)
+        Assert.Equal(3, TiffFiles.Read(output).Count)
     End Sub
 
     <Fact>
@@ -185,7 +194,7 @@ Public Class ConvertTests
         choose("5:     Cmp")
         output = IO.Path.Combine(folder, "out.cmp")
         Dim answered = MainWindow.Answer("Error", DialogResult.OK)
-        form.convert(Source("cmp.tif", 1, 1), output, "convert")
+        Assert.False(form.convert(Source("cmp.tif", 1, 1), output, "convert"))
         Assert.NotNull(answered())
         Assert.False(File.Exists(output))
     End Sub

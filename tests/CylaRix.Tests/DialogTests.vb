@@ -46,6 +46,20 @@ Public Class DialogTests
     End Function
 
     <Fact>
+    Public Sub CanvasSizeBoxesTakeDigitsMinusAndTheSeparatorOnly()
+        Using dialog As New CylaRix.FormResizeCanvas
+            For Each box In {dialog.TextBoxSizeWidth, dialog.TextBoxSizeHeight}
+                Dim typed = Function(key As Char)
+                                Dim args As New KeyPressEventArgs(key)
+                                GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {args})
+                                Return args.Handled
+                            End Function
+                Assert.Equal({False, False, False, True}, {typed("5"c), typed("-"c), typed(CylaRix.separator(0)), typed("a"c)})
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BordersDialogTurnsItsRowOnAndConvertBlanksOutsideTheBorders()
         Dim unit = Options.PerUnit(100)
         MainWindow.Answer(Of CylaRix.FormBorders)(Function(dialog) True,

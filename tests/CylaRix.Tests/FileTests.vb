@@ -126,9 +126,9 @@ Public Class FileTests
         CylaRix.selectedfolder = folder & IO.Path.DirectorySeparatorChar
         form.CheckBoxSubfolders.Checked = True
         Assert.Equal(3, CylaRix.nrFiles)
-        CombineInBatch("[DIR].tif")
-        Assert.Equal(2, Pages("x.tif"))
-        Assert.Equal(1, Pages("y.tif"))
+        CombineInBatch("scan_[DIR].tif")
+        Assert.Equal(2, Pages("scan_x.tif"))
+        Assert.Equal(1, Pages("scan_y.tif"))
     End Sub
 
     <Fact>

@@ -1,9 +1,11 @@
 <Collection("Main window")>
 Public Class OptionTests
+    Private ReadOnly main As MainWindow
     Private ReadOnly form As CylaRix.Form1
     Private ReadOnly folder As String = TiffFiles.NewFolder
 
     Public Sub New(main As MainWindow)
+        Me.main = main
         form = main.Form
         main.Reset()
     End Sub
@@ -45,6 +47,15 @@ Public Class OptionTests
         Next
         Assert.True(dark > 100, "text drawn at the top centre")
         Assert.False(page.IsDark(200, 250))
+
+        CylaRix.specs(9, 5) = "1"
+        Dim bold = Convert(1, Function(p, x, y) Color.White)
+        Assert.True(Enumerable.Range(0, 100).Sum(Function(y) Enumerable.Range(0, bold.Width).Count(Function(x) bold.IsDark(x, y))) > dark * 1.1, "bold alone is bold")
+        Dim white As New Bitmap(400, 300)
+        white.SetResolution(100, 100)
+        main.SetField("image2", New Leadtools.RasterImage(white))
+        CylaRix.specs(9, 9) = "Page [p]" & vbCr
+        Assert.Equal("", form.convert_annotationAPI("out.tif", 1, 1))
     End Sub
 
     <Fact>
@@ -142,6 +153,33 @@ Public Class OptionTests
             Next
         Next
         Assert.True(rows.Skip(100).Take(100).Sum > 500 And rows.Take(60).Sum = 0 And rows.Skip(240).Sum = 0)
+
+        CylaRix.specs(10, 1) = "2"
+        Dim large = Convert(1, Function(p, x, y) Color.White)
+        Dim inkHeight = Function(marked As TiffFiles.Page) Enumerable.Range(0, marked.Height).Count(Function(y) Enumerable.Range(0, marked.Width).Any(Function(x) marked.IsDark(x, y)))
+        Assert.True(inkHeight(large) > inkHeight(page) * 1.3, inkHeight(large) & " rows at 120 %, " & inkHeight(page) & " at 80 %")
+    End Sub
+
+    <Fact>
+    Public Sub WatermarkTooWideForThePageIsShrunkToItsWidth()
+        CylaRix.specs(10, 0) = "0" : CylaRix.specs(10, 1) = "0" : CylaRix.specs(10, 2) = "False" : CylaRix.specs(10, 3) = "I" & Space(30) & "I"
+        Options.Choose(form, 10)
+        Dim page = Convert(24, Function(p, x, y) Color.White)
+        Dim marked = Function(x As Integer) Enumerable.Range(0, page.Height).Any(Function(y) page.GetColor(x, y).R < 200)
+        Assert.True(Enumerable.Range(0, 40).Any(marked) And Enumerable.Range(page.Width - 40, 40).Any(marked), "both ends on the page")
+    End Sub
+
+    <Fact>
+    Public Sub ResizeAfterCropAdjustsTheResolutionByTheResizeAlone()
+        Dim unit = Options.PerUnit(100)
+        CylaRix.specs(4, 0) = "0" : CylaRix.specs(4, 1) = "0"
+        CylaRix.specs(4, 2) = CStr(200 / unit) : CylaRix.specs(4, 3) = CStr(100 / unit) : CylaRix.specs(4, 4) = "False"
+        CylaRix.specs(6, 0) = "50" : CylaRix.specs(6, 1) = "50" : CylaRix.specs(6, 2) = "2" : CylaRix.specs(6, 3) = "True"
+        CylaRix.specs(6, 4) = "False" : CylaRix.specs(6, 5) = "False" : CylaRix.specs(6, 6) = "False"
+        Options.Choose(form, 4, 6)
+        Dim page = Convert(1, Function(p, x, y) Color.White)
+        Assert.True(Math.Abs(page.Width - 100) <= 1, page.Width & " px")
+        Assert.Equal(50.0F, page.XResolution)
     End Sub
 
     <Fact>
@@ -191,6 +229,11 @@ Public Class OptionTests
         TiffFiles.Write(source, 3, 400, 300, 1, Function(p, x, y) If(p <> 1 And x > 100 And x < 300 And y > 100 And y < 120, Color.Black, Color.White))
         form.ComboBoxGraphicsFormat.SelectedIndex = 1
         form.ComboBoxTiffCompression.SelectedIndex = 3
+        Assert.True(form.convert(source, output, "convert"))
+        Assert.Equal(2, TiffFiles.Read(output).Count)
+
+        TiffFiles.Write(source, 3, 400, 300, 1, Function(p, x, y) If(p <> 0 And x > 100 And x < 300 And y > 100 And y < 120, Color.Black, Color.White))
+        MainWindow.Answer(Of CylaRix.FormDialog)(Function(dialog) True, Sub(dialog) dialog.ButtonOverwrite.PerformClick())
         Assert.True(form.convert(source, output, "convert"))
         Assert.Equal(2, TiffFiles.Read(output).Count)
     End Sub
