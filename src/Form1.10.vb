@@ -518,9 +518,10 @@ Partial Public Class Form1
             ' The 56 pt measurement is only a probe. If the scaled text would pass 95% of the
             ' page width, factor becomes page width over the probe width at 72 pt. A 3000 px
             ' probe on a 2480 px page gives about 0.64, about 46 pt.
-            If myStringSize.Width * 72 / 56 * factor > bmp.Width * 0.95 Then
+            Dim probewidth72 As Single = myStringSize.Width * 72 / 56
+            If probewidth72 * factor > bmp.Width * 0.95 Then
 
-                factor = bmp.Width / (myStringSize.Width * 72 / 56)
+                factor = bmp.Width / probewidth72
 
                 myFont = New Font("Arial", 72 * factor * mystep / 100)
 

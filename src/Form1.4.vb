@@ -260,12 +260,9 @@ Partial Public Class Form1
                         End If
 
                         If customextension <> "" Then
-                            If customextension = "getsource" Then
-                                'Convert to same format as the input file.
-                                tmpFile = Path.ChangeExtension(tmpFile, Path.GetExtension(tmpFile))
-                            Else
-                                tmpFile = Path.ChangeExtension(tmpFile, customextension)
-                            End If
+                            ' "getsource" converts to the same format as the input file, so the
+                            ' name keeps its own extension.
+                            If customextension <> "getsource" Then tmpFile = Path.ChangeExtension(tmpFile, customextension)
                         Else
                             If newextension <> "" Then
                                 tmpFile = Path.ChangeExtension(tmpFile, newextension)

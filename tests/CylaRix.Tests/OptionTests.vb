@@ -19,6 +19,19 @@ Public Class OptionTests
         Return TiffFiles.Read(output)(0)
     End Function
 
+    ''' <summary>The dark pixels in each row of a page.</summary>
+    Private Shared Function DarkRows(page As TiffFiles.Page) As Integer()
+        Return Enumerable.Range(0, page.Height).Select(Function(y) Enumerable.Range(0, page.Width).Count(Function(x) page.IsDark(x, y))).ToArray
+    End Function
+
+    ''' <summary>Annotation row settings: the text at the top centre in DejaVu Sans 20, regular and opaque.</summary>
+    Private Shared Sub Annotation(colour As Color, text As String)
+        CylaRix.specs(9, 0) = "3"
+        CylaRix.specs(9, 3) = "DejaVu Sans" : CylaRix.specs(9, 4) = "20" : CylaRix.specs(9, 5) = "0"
+        CylaRix.specs(9, 6) = CStr(colour.ToArgb) : CylaRix.specs(9, 7) = "0"
+        CylaRix.specs(9, 9) = text
+    End Sub
+
     <Fact>
     Public Sub CropKeepsTheChosenAreaOfAOneBitPage()
         Dim unit = Options.PerUnit(100)
@@ -33,24 +46,16 @@ Public Class OptionTests
 
     <Fact>
     Public Sub BlackAnnotationIsDrawnThroughTextOutWithItsPlaceholders()
-        CylaRix.specs(9, 0) = "3"
-        CylaRix.specs(9, 3) = "DejaVu Sans" : CylaRix.specs(9, 4) = "20" : CylaRix.specs(9, 5) = "0"
-        CylaRix.specs(9, 6) = CStr(Color.Black.ToArgb) : CylaRix.specs(9, 7) = "0"
-        CylaRix.specs(9, 9) = "Page [p] of [pp]"
+        Annotation(Color.Black, "Page [p] of [pp]")
         Options.Choose(form, 9)
         Dim page = Convert(1, Function(p, x, y) Color.White)
-        Dim dark = 0
-        For y = 0 To 100
-            For x = 0 To page.Width - 1
-                If page.IsDark(x, y) Then dark += 1
-            Next
-        Next
+        Dim dark = DarkRows(page).Take(101).Sum
         Assert.True(dark > 100, "text drawn at the top centre")
         Assert.False(page.IsDark(200, 250))
 
         CylaRix.specs(9, 5) = "1"
         Dim bold = Convert(1, Function(p, x, y) Color.White)
-        Assert.True(Enumerable.Range(0, 100).Sum(Function(y) Enumerable.Range(0, bold.Width).Count(Function(x) bold.IsDark(x, y))) > dark * 1.1, "bold alone is bold")
+        Assert.True(DarkRows(bold).Take(101).Sum > dark * 1.1, "bold alone is bold")
         Dim white As New Bitmap(400, 300)
         white.SetResolution(100, 100)
         main.SetField("image2", New Leadtools.RasterImage(white))
@@ -124,10 +129,7 @@ Public Class OptionTests
 
     <Fact>
     Public Sub ColourAnnotationOnAOneBitPageIsDrawnInColourAtTheSameResolution()
-        CylaRix.specs(9, 0) = "3"
-        CylaRix.specs(9, 3) = "DejaVu Sans" : CylaRix.specs(9, 4) = "20" : CylaRix.specs(9, 5) = "0"
-        CylaRix.specs(9, 6) = CStr(Color.Red.ToArgb) : CylaRix.specs(9, 7) = "0"
-        CylaRix.specs(9, 9) = "Draft"
+        Annotation(Color.Red, "Draft")
         Options.Choose(form, 9)
         Dim page = Convert(1, AddressOf Square)
         Assert.Equal(100.0F, page.XResolution)
@@ -146,17 +148,12 @@ Public Class OptionTests
         Options.Choose(form, 10)
         Dim page = Convert(1, Function(p, x, y) Color.White)
         Assert.Equal(1, page.Bits)
-        Dim rows(page.Height - 1) As Integer
-        For y = 0 To page.Height - 1
-            For x = 0 To page.Width - 1
-                If page.IsDark(x, y) Then rows(y) += 1
-            Next
-        Next
+        Dim rows = DarkRows(page)
         Assert.True(rows.Skip(100).Take(100).Sum > 500 And rows.Take(60).Sum = 0 And rows.Skip(240).Sum = 0)
 
         CylaRix.specs(10, 1) = "2"
         Dim large = Convert(1, Function(p, x, y) Color.White)
-        Dim inkHeight = Function(marked As TiffFiles.Page) Enumerable.Range(0, marked.Height).Count(Function(y) Enumerable.Range(0, marked.Width).Any(Function(x) marked.IsDark(x, y)))
+        Dim inkHeight = Function(marked As TiffFiles.Page) DarkRows(marked).Count(Function(n) n > 0)
         Assert.True(inkHeight(large) > inkHeight(page) * 1.3, inkHeight(large) & " rows at 120 %, " & inkHeight(page) & " at 80 %")
     End Sub
 
@@ -269,12 +266,7 @@ Public Class OptionTests
         Dim page = TiffFiles.Read(output)(0)
         Assert.True(page.Compression = BitMiracle.LibTiff.Classic.Compression.CCITTFAX4 And page.Bits = 1 And page.Width = 800)
         Assert.Equal(200.0F, page.XResolution)
-        Dim dark = 0
-        For y = 0 To page.Height - 1
-            For x = 0 To page.Width - 1
-                If page.IsDark(x, y) Then dark += 1
-            Next
-        Next
+        Dim dark = DarkRows(page).Sum
         Assert.True(dark > 1000, dark & " dark pixels")
     End Sub
 End Class
