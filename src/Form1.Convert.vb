@@ -108,13 +108,13 @@ Partial Public Class Form1
                                 Me.Cursor = Cursors.Default
                                 ButtonAbort.Visible = False
                                 ButtonOKConvert.Enabled = True
-                                ToolStripMenuItem5.Enabled = True
+                                ConvertToolStripMenuItem.Enabled = True
                                 ButtonOKSplit.Enabled = True
-                                ToolStripMenuItem6.Enabled = True
+                                SplitToolStripMenuItem.Enabled = True
                                 ButtonOKCombine.Enabled = True
-                                ToolStripMenuItem7.Enabled = True
+                                CombineToolStripMenuItem.Enabled = True
                                 ButtonPreview.Enabled = True
-                                ToolStripMenuItem4.Enabled = True
+                                PreviewToolStripMenuItem.Enabled = True
                                 ToolStripProgressBar1.Visible = False
                                 ToolStripProgressBar2.Visible = False
                                 Me.LabelFile.Text = ""
@@ -220,13 +220,13 @@ Partial Public Class Form1
                         If MessageBox.Show("OK to abort the process?", "Stop", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             ButtonAbort.Visible = False
                             ButtonOKConvert.Enabled = True
-                            ToolStripMenuItem5.Enabled = True
+                            ConvertToolStripMenuItem.Enabled = True
                             ButtonOKSplit.Enabled = True
-                            ToolStripMenuItem6.Enabled = True
+                            SplitToolStripMenuItem.Enabled = True
                             ButtonOKCombine.Enabled = True
-                            ToolStripMenuItem7.Enabled = True
+                            CombineToolStripMenuItem.Enabled = True
                             ButtonPreview.Enabled = True
-                            ToolStripMenuItem4.Enabled = True
+                            PreviewToolStripMenuItem.Enabled = True
                             ToolStripProgressBar1.Visible = False
                             ToolStripProgressBar2.Visible = False
                             Me.LabelFile.Text = ""
@@ -294,13 +294,13 @@ Partial Public Class Form1
                                                 abort = True
                                                 ButtonAbort.Visible = False
                                                 ButtonOKConvert.Enabled = True
-                                                ToolStripMenuItem5.Enabled = True
+                                                ConvertToolStripMenuItem.Enabled = True
                                                 ButtonOKSplit.Enabled = True
-                                                ToolStripMenuItem6.Enabled = True
+                                                SplitToolStripMenuItem.Enabled = True
                                                 ButtonOKCombine.Enabled = True
-                                                ToolStripMenuItem7.Enabled = True
+                                                CombineToolStripMenuItem.Enabled = True
                                                 ButtonPreview.Enabled = True
-                                                ToolStripMenuItem4.Enabled = True
+                                                PreviewToolStripMenuItem.Enabled = True
                                                 ToolStripProgressBar1.Visible = False
                                                 codecs.Dispose()
                                                 RasterCodecs.Shutdown()
@@ -312,13 +312,13 @@ Partial Public Class Form1
                                                     abort = True
                                                     ButtonAbort.Visible = False
                                                     ButtonOKConvert.Enabled = True
-                                                    ToolStripMenuItem5.Enabled = True
+                                                    ConvertToolStripMenuItem.Enabled = True
                                                     ButtonOKSplit.Enabled = True
-                                                    ToolStripMenuItem6.Enabled = True
+                                                    SplitToolStripMenuItem.Enabled = True
                                                     ButtonOKCombine.Enabled = True
-                                                    ToolStripMenuItem7.Enabled = True
+                                                    CombineToolStripMenuItem.Enabled = True
                                                     ButtonPreview.Enabled = True
-                                                    ToolStripMenuItem4.Enabled = True
+                                                    PreviewToolStripMenuItem.Enabled = True
                                                     ToolStripProgressBar1.Visible = False
                                                 Else
                                                     Me.Cursor = Cursors.WaitCursor
@@ -428,13 +428,13 @@ Partial Public Class Form1
                             Me.Cursor = Cursors.Default
                             ButtonAbort.Visible = False
                             ButtonOKConvert.Enabled = True
-                            ToolStripMenuItem5.Enabled = True
+                            ConvertToolStripMenuItem.Enabled = True
                             ButtonOKSplit.Enabled = True
-                            ToolStripMenuItem6.Enabled = True
+                            SplitToolStripMenuItem.Enabled = True
                             ButtonOKCombine.Enabled = True
-                            ToolStripMenuItem7.Enabled = True
+                            CombineToolStripMenuItem.Enabled = True
                             ButtonPreview.Enabled = True
-                            ToolStripMenuItem4.Enabled = True
+                            PreviewToolStripMenuItem.Enabled = True
                             ToolStripProgressBar1.Visible = False
                             ToolStripProgressBar2.Visible = False
                             LabelFile.Text = ""
@@ -636,7 +636,7 @@ Partial Public Class Form1
 
             GC.Collect()
 
-            ToolStripMenuItem11.Enabled = True
+            OpenLastProcessedFileToolStripMenuItem.Enabled = True
             Return Not savefailed
 
         Catch ex As Exception

@@ -76,28 +76,28 @@ Partial Class Form1
       Me.ContextMenuStripFile = New System.Windows.Forms.ContextMenuStrip(Me.components)
       Me.OpenFileToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
       Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator
-      Me.ToolStripMenuItem11 = New System.Windows.Forms.ToolStripMenuItem
+      Me.OpenLastProcessedFileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
       Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator
       Me.OpenErrorLogToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
       Me.ToolStripSeparator14 = New System.Windows.Forms.ToolStripSeparator
-      Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripMenuItem
-      Me.ToolStripMenuItem5 = New System.Windows.Forms.ToolStripMenuItem
-      Me.ToolStripMenuItem6 = New System.Windows.Forms.ToolStripMenuItem
-      Me.ToolStripMenuItem7 = New System.Windows.Forms.ToolStripMenuItem
+      Me.PreviewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+      Me.ConvertToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+      Me.SplitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+      Me.CombineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
       Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator
-      Me.ToolStripMenuItem8 = New System.Windows.Forms.ToolStripMenuItem
-      Me.ToolStripMenuItem9 = New System.Windows.Forms.ToolStripMenuItem
-      Me.ToolStripMenuItem10 = New System.Windows.Forms.ToolStripMenuItem
+      Me.BackupInformationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+      Me.BackupOpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+      Me.BackupClearToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
       Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator
       Me.ExitToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
       Me.ContextMenuStripHelp = New System.Windows.Forms.ContextMenuStrip(Me.components)
       Me.HelpToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
       Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
-      Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem
-      Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
-      Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+      Me.FAQToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+      Me.UpgradeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+      Me.WebsiteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
       Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
-      Me.SboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+      Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
       Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
       Me.RegisterToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
       Me.PanelMenu = New System.Windows.Forms.Panel
@@ -118,8 +118,8 @@ Partial Class Form1
       Me.OpenFileDialogBackup = New System.Windows.Forms.OpenFileDialog
       Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
       Me.InvisibleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+      Me.OpenFilesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
       Me.NextPageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-      Me.NextPageToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
       Me.OpenLastCreatedFileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
       Me.ContextMenuStripTemplates = New System.Windows.Forms.ContextMenuStrip(Me.components)
       Me.OpenTemplateToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -828,7 +828,7 @@ Partial Class Form1
       '
       'ContextMenuStripFile
       '
-      Me.ContextMenuStripFile.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenFileToolStripMenuItem1, Me.ToolStripSeparator4, Me.ToolStripMenuItem11, Me.ToolStripSeparator7, Me.OpenErrorLogToolStripMenuItem, Me.ToolStripSeparator14, Me.ToolStripMenuItem4, Me.ToolStripMenuItem5, Me.ToolStripMenuItem6, Me.ToolStripMenuItem7, Me.ToolStripSeparator5, Me.ToolStripMenuItem8, Me.ToolStripMenuItem9, Me.ToolStripMenuItem10, Me.ToolStripSeparator6, Me.ExitToolStripMenuItem1})
+      Me.ContextMenuStripFile.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenFileToolStripMenuItem1, Me.ToolStripSeparator4, Me.OpenLastProcessedFileToolStripMenuItem, Me.ToolStripSeparator7, Me.OpenErrorLogToolStripMenuItem, Me.ToolStripSeparator14, Me.PreviewToolStripMenuItem, Me.ConvertToolStripMenuItem, Me.SplitToolStripMenuItem, Me.CombineToolStripMenuItem, Me.ToolStripSeparator5, Me.BackupInformationToolStripMenuItem, Me.BackupOpenToolStripMenuItem, Me.BackupClearToolStripMenuItem, Me.ToolStripSeparator6, Me.ExitToolStripMenuItem1})
       Me.ContextMenuStripFile.Name = "ContextMenuStripFile"
       Me.ContextMenuStripFile.Size = New System.Drawing.Size(355, 386)
       '
@@ -845,14 +845,14 @@ Partial Class Form1
       Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
       Me.ToolStripSeparator4.Size = New System.Drawing.Size(351, 6)
       '
-      'ToolStripMenuItem11
+      'OpenLastProcessedFileToolStripMenuItem
       '
-      Me.ToolStripMenuItem11.Enabled = False
-      Me.ToolStripMenuItem11.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.ToolStripMenuItem11.Name = "ToolStripMenuItem11"
-      Me.ToolStripMenuItem11.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.L), System.Windows.Forms.Keys)
-      Me.ToolStripMenuItem11.Size = New System.Drawing.Size(354, 32)
-      Me.ToolStripMenuItem11.Text = "Open last processed file"
+      Me.OpenLastProcessedFileToolStripMenuItem.Enabled = False
+      Me.OpenLastProcessedFileToolStripMenuItem.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+      Me.OpenLastProcessedFileToolStripMenuItem.Name = "OpenLastProcessedFileToolStripMenuItem"
+      Me.OpenLastProcessedFileToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.L), System.Windows.Forms.Keys)
+      Me.OpenLastProcessedFileToolStripMenuItem.Size = New System.Drawing.Size(354, 32)
+      Me.OpenLastProcessedFileToolStripMenuItem.Text = "Open last processed file"
       '
       'ToolStripSeparator7
       '
@@ -871,63 +871,63 @@ Partial Class Form1
       Me.ToolStripSeparator14.Name = "ToolStripSeparator14"
       Me.ToolStripSeparator14.Size = New System.Drawing.Size(351, 6)
       '
-      'ToolStripMenuItem4
+      'PreviewToolStripMenuItem
       '
-      Me.ToolStripMenuItem4.Enabled = False
-      Me.ToolStripMenuItem4.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
-      Me.ToolStripMenuItem4.Size = New System.Drawing.Size(354, 32)
-      Me.ToolStripMenuItem4.Text = "Preview"
+      Me.PreviewToolStripMenuItem.Enabled = False
+      Me.PreviewToolStripMenuItem.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+      Me.PreviewToolStripMenuItem.Name = "PreviewToolStripMenuItem"
+      Me.PreviewToolStripMenuItem.Size = New System.Drawing.Size(354, 32)
+      Me.PreviewToolStripMenuItem.Text = "Preview"
       '
-      'ToolStripMenuItem5
+      'ConvertToolStripMenuItem
       '
-      Me.ToolStripMenuItem5.Enabled = False
-      Me.ToolStripMenuItem5.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.ToolStripMenuItem5.Name = "ToolStripMenuItem5"
-      Me.ToolStripMenuItem5.Size = New System.Drawing.Size(354, 32)
-      Me.ToolStripMenuItem5.Text = "Convert"
+      Me.ConvertToolStripMenuItem.Enabled = False
+      Me.ConvertToolStripMenuItem.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+      Me.ConvertToolStripMenuItem.Name = "ConvertToolStripMenuItem"
+      Me.ConvertToolStripMenuItem.Size = New System.Drawing.Size(354, 32)
+      Me.ConvertToolStripMenuItem.Text = "Convert"
       '
-      'ToolStripMenuItem6
+      'SplitToolStripMenuItem
       '
-      Me.ToolStripMenuItem6.Enabled = False
-      Me.ToolStripMenuItem6.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.ToolStripMenuItem6.Name = "ToolStripMenuItem6"
-      Me.ToolStripMenuItem6.Size = New System.Drawing.Size(354, 32)
-      Me.ToolStripMenuItem6.Text = "Convert/Split"
+      Me.SplitToolStripMenuItem.Enabled = False
+      Me.SplitToolStripMenuItem.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+      Me.SplitToolStripMenuItem.Name = "SplitToolStripMenuItem"
+      Me.SplitToolStripMenuItem.Size = New System.Drawing.Size(354, 32)
+      Me.SplitToolStripMenuItem.Text = "Convert/Split"
       '
-      'ToolStripMenuItem7
+      'CombineToolStripMenuItem
       '
-      Me.ToolStripMenuItem7.Enabled = False
-      Me.ToolStripMenuItem7.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.ToolStripMenuItem7.Name = "ToolStripMenuItem7"
-      Me.ToolStripMenuItem7.Size = New System.Drawing.Size(354, 32)
-      Me.ToolStripMenuItem7.Text = "Convert/Combine"
+      Me.CombineToolStripMenuItem.Enabled = False
+      Me.CombineToolStripMenuItem.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+      Me.CombineToolStripMenuItem.Name = "CombineToolStripMenuItem"
+      Me.CombineToolStripMenuItem.Size = New System.Drawing.Size(354, 32)
+      Me.CombineToolStripMenuItem.Text = "Convert/Combine"
       '
       'ToolStripSeparator5
       '
       Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
       Me.ToolStripSeparator5.Size = New System.Drawing.Size(351, 6)
       '
-      'ToolStripMenuItem8
+      'BackupInformationToolStripMenuItem
       '
-      Me.ToolStripMenuItem8.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.ToolStripMenuItem8.Name = "ToolStripMenuItem8"
-      Me.ToolStripMenuItem8.Size = New System.Drawing.Size(354, 32)
-      Me.ToolStripMenuItem8.Text = "Backup: Information"
+      Me.BackupInformationToolStripMenuItem.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+      Me.BackupInformationToolStripMenuItem.Name = "BackupInformationToolStripMenuItem"
+      Me.BackupInformationToolStripMenuItem.Size = New System.Drawing.Size(354, 32)
+      Me.BackupInformationToolStripMenuItem.Text = "Backup: Information"
       '
-      'ToolStripMenuItem9
+      'BackupOpenToolStripMenuItem
       '
-      Me.ToolStripMenuItem9.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.ToolStripMenuItem9.Name = "ToolStripMenuItem9"
-      Me.ToolStripMenuItem9.Size = New System.Drawing.Size(354, 32)
-      Me.ToolStripMenuItem9.Text = "Backup: Open"
+      Me.BackupOpenToolStripMenuItem.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+      Me.BackupOpenToolStripMenuItem.Name = "BackupOpenToolStripMenuItem"
+      Me.BackupOpenToolStripMenuItem.Size = New System.Drawing.Size(354, 32)
+      Me.BackupOpenToolStripMenuItem.Text = "Backup: Open"
       '
-      'ToolStripMenuItem10
+      'BackupClearToolStripMenuItem
       '
-      Me.ToolStripMenuItem10.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.ToolStripMenuItem10.Name = "ToolStripMenuItem10"
-      Me.ToolStripMenuItem10.Size = New System.Drawing.Size(354, 32)
-      Me.ToolStripMenuItem10.Text = "Backup: Clear..."
+      Me.BackupClearToolStripMenuItem.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+      Me.BackupClearToolStripMenuItem.Name = "BackupClearToolStripMenuItem"
+      Me.BackupClearToolStripMenuItem.Size = New System.Drawing.Size(354, 32)
+      Me.BackupClearToolStripMenuItem.Text = "Backup: Clear..."
       '
       'ToolStripSeparator6
       '
@@ -944,7 +944,7 @@ Partial Class Form1
       'ContextMenuStripHelp
       '
       Me.ContextMenuStripHelp.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.ContextMenuStripHelp.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HelpToolStripMenuItem2, Me.ToolStripSeparator1, Me.ToolStripMenuItem3, Me.ToolStripMenuItem2, Me.ToolStripMenuItem1, Me.ToolStripSeparator2, Me.SboutToolStripMenuItem, Me.ToolStripSeparator3, Me.RegisterToolStripMenuItem1})
+      Me.ContextMenuStripHelp.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HelpToolStripMenuItem2, Me.ToolStripSeparator1, Me.FAQToolStripMenuItem, Me.UpgradeToolStripMenuItem, Me.WebsiteToolStripMenuItem, Me.ToolStripSeparator2, Me.AboutToolStripMenuItem, Me.ToolStripSeparator3, Me.RegisterToolStripMenuItem1})
       Me.ContextMenuStripHelp.Name = "ContextMenuStripHelp"
       Me.ContextMenuStripHelp.Size = New System.Drawing.Size(365, 214)
       '
@@ -959,34 +959,34 @@ Partial Class Form1
       Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
       Me.ToolStripSeparator1.Size = New System.Drawing.Size(361, 6)
       '
-      'ToolStripMenuItem3
+      'FAQToolStripMenuItem
       '
-      Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
-      Me.ToolStripMenuItem3.Size = New System.Drawing.Size(364, 32)
-      Me.ToolStripMenuItem3.Text = "Frequently asked questions FAQ"
+      Me.FAQToolStripMenuItem.Name = "FAQToolStripMenuItem"
+      Me.FAQToolStripMenuItem.Size = New System.Drawing.Size(364, 32)
+      Me.FAQToolStripMenuItem.Text = "Frequently asked questions FAQ"
       '
-      'ToolStripMenuItem2
+      'UpgradeToolStripMenuItem
       '
-      Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-      Me.ToolStripMenuItem2.Size = New System.Drawing.Size(364, 32)
-      Me.ToolStripMenuItem2.Text = "Upgrade information"
+      Me.UpgradeToolStripMenuItem.Name = "UpgradeToolStripMenuItem"
+      Me.UpgradeToolStripMenuItem.Size = New System.Drawing.Size(364, 32)
+      Me.UpgradeToolStripMenuItem.Text = "Upgrade information"
       '
-      'ToolStripMenuItem1
+      'WebsiteToolStripMenuItem
       '
-      Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-      Me.ToolStripMenuItem1.Size = New System.Drawing.Size(364, 32)
-      Me.ToolStripMenuItem1.Text = "Examplesoft Co website"
+      Me.WebsiteToolStripMenuItem.Name = "WebsiteToolStripMenuItem"
+      Me.WebsiteToolStripMenuItem.Size = New System.Drawing.Size(364, 32)
+      Me.WebsiteToolStripMenuItem.Text = "Examplesoft Co website"
       '
       'ToolStripSeparator2
       '
       Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
       Me.ToolStripSeparator2.Size = New System.Drawing.Size(361, 6)
       '
-      'SboutToolStripMenuItem
+      'AboutToolStripMenuItem
       '
-      Me.SboutToolStripMenuItem.Name = "SboutToolStripMenuItem"
-      Me.SboutToolStripMenuItem.Size = New System.Drawing.Size(364, 32)
-      Me.SboutToolStripMenuItem.Text = "About"
+      Me.AboutToolStripMenuItem.Name = "AboutToolStripMenuItem"
+      Me.AboutToolStripMenuItem.Size = New System.Drawing.Size(364, 32)
+      Me.AboutToolStripMenuItem.Text = "About"
       '
       'ToolStripSeparator3
       '
@@ -1173,25 +1173,25 @@ Partial Class Form1
       '
       'InvisibleToolStripMenuItem
       '
-      Me.InvisibleToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NextPageToolStripMenuItem, Me.NextPageToolStripMenuItem1, Me.OpenLastCreatedFileToolStripMenuItem})
+      Me.InvisibleToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenFilesToolStripMenuItem, Me.NextPageToolStripMenuItem, Me.OpenLastCreatedFileToolStripMenuItem})
       Me.InvisibleToolStripMenuItem.Name = "InvisibleToolStripMenuItem"
       Me.InvisibleToolStripMenuItem.Size = New System.Drawing.Size(112, 26)
       Me.InvisibleToolStripMenuItem.Text = "InvisibleMenu"
       Me.InvisibleToolStripMenuItem.Visible = False
       '
+      'OpenFilesToolStripMenuItem
+      '
+      Me.OpenFilesToolStripMenuItem.Name = "OpenFilesToolStripMenuItem"
+      Me.OpenFilesToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
+      Me.OpenFilesToolStripMenuItem.Size = New System.Drawing.Size(273, 24)
+      Me.OpenFilesToolStripMenuItem.Text = "Open Files"
+      '
       'NextPageToolStripMenuItem
       '
       Me.NextPageToolStripMenuItem.Name = "NextPageToolStripMenuItem"
-      Me.NextPageToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
+      Me.NextPageToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
       Me.NextPageToolStripMenuItem.Size = New System.Drawing.Size(273, 24)
-      Me.NextPageToolStripMenuItem.Text = "Open Files"
-      '
-      'NextPageToolStripMenuItem1
-      '
-      Me.NextPageToolStripMenuItem1.Name = "NextPageToolStripMenuItem1"
-      Me.NextPageToolStripMenuItem1.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
-      Me.NextPageToolStripMenuItem1.Size = New System.Drawing.Size(273, 24)
-      Me.NextPageToolStripMenuItem1.Text = "Next Page"
+      Me.NextPageToolStripMenuItem.Text = "Next Page"
       '
       'OpenLastCreatedFileToolStripMenuItem
       '

@@ -577,20 +577,20 @@ Partial Public Class Form1
             LabelFile.Text = ""
             If filenamearray(0) <> "" Then FolderBrowserDialog1.SelectedPath = System.IO.Path.GetDirectoryName(filenamearray(0))
             ButtonOKConvert.Enabled = True
-            ToolStripMenuItem5.Enabled = True
+            ConvertToolStripMenuItem.Enabled = True
             ' Combining needs at least two files.
             If nrFiles > 1 Then
                 ButtonOKCombine.Enabled = True
-                ToolStripMenuItem7.Enabled = True
+                CombineToolStripMenuItem.Enabled = True
             Else
                 ButtonOKCombine.Enabled = False
-                ToolStripMenuItem7.Enabled = False
+                CombineToolStripMenuItem.Enabled = False
             End If
             ButtonOKSplit.Enabled = True
-            ToolStripMenuItem6.Enabled = True
+            SplitToolStripMenuItem.Enabled = True
 
             ButtonPreview.Enabled = True
-            ToolStripMenuItem4.Enabled = True
+            PreviewToolStripMenuItem.Enabled = True
 
             ' An empty selectedfolder marks file mode, and CheckBoxSubfolders_CheckedChanged
             ' relies on it.
@@ -644,15 +644,15 @@ Partial Public Class Form1
 
             selectedsourcefileoption = "folder"
             ButtonOKConvert.Enabled = True
-            ToolStripMenuItem5.Enabled = True
+            ConvertToolStripMenuItem.Enabled = True
             ButtonOKCombine.Enabled = True
-            ToolStripMenuItem7.Enabled = True
+            CombineToolStripMenuItem.Enabled = True
             ButtonOKSplit.Enabled = True
-            ToolStripMenuItem6.Enabled = True
+            SplitToolStripMenuItem.Enabled = True
 
 
             ButtonPreview.Enabled = True
-            ToolStripMenuItem4.Enabled = True
+            PreviewToolStripMenuItem.Enabled = True
 
             ' A non-empty value here lets the subfolder checkbox trigger a rescan.
             selectedfolder = FolderBrowserDialog1.SelectedPath + IO.Path.DirectorySeparatorChar
@@ -661,7 +661,7 @@ Partial Public Class Form1
 
 
             ButtonOKCombine.Enabled = True
-            ToolStripMenuItem7.Enabled = True
+            CombineToolStripMenuItem.Enabled = True
 
         End If
     End Sub
@@ -689,10 +689,10 @@ Partial Public Class Form1
         End If
         If nrFiles < 2 Then
             ButtonOKCombine.Enabled = False
-            ToolStripMenuItem7.Enabled = False
+            CombineToolStripMenuItem.Enabled = False
         Else
             ButtonOKCombine.Enabled = True
-            ToolStripMenuItem7.Enabled = True
+            CombineToolStripMenuItem.Enabled = True
         End If
         If nrFiles > 0 Then
             ButtonFileView.Enabled = True

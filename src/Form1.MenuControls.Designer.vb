@@ -1,16 +1,16 @@
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents SboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PanelMenu As System.Windows.Forms.Panel
     Friend WithEvents ButtonMenuSetup As System.Windows.Forms.Button
     Friend WithEvents ButtonMenuHelp As System.Windows.Forms.Button
     Friend WithEvents ButtonMenuFile As System.Windows.Forms.Button
     Friend WithEvents ButtonMenuoptions As System.Windows.Forms.Button
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FAQToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpgradeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WebsiteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ContextMenuStripOptions As System.Windows.Forms.ContextMenuStrip
@@ -30,21 +30,21 @@ Partial Class Form1
     Friend WithEvents ButtonFileView As System.Windows.Forms.Button
     Friend WithEvents ButtonPageNext As System.Windows.Forms.Button
     Friend WithEvents ButtonPagePrevious As System.Windows.Forms.Button
-    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PreviewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CombineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ButtonClose As System.Windows.Forms.Button
     Friend WithEvents OpenFileDialogView As System.Windows.Forms.OpenFileDialog
     Friend WithEvents ButtonFileInfo As System.Windows.Forms.Button
-    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BackupInformationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BackupOpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BackupClearToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents OpenFileDialogBackup As System.Windows.Forms.OpenFileDialog
     Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents InvisibleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents NextPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenFilesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -450,7 +450,7 @@ Partial Public Class Form1
     ''' Builds the About text. The licence line depends on demoversion, licensecode and
     ''' preregistered, in that order. Any exception is ignored and no box is shown.
     ''' </summary>
-    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SboutToolStripMenuItem.Click
+    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         Try
             Dim s As String = appname
             s = s & vbCrLf & vbCrLf & "Version " & Application.ProductVersion

@@ -164,14 +164,14 @@ Partial Public Class Form1
 
         'Before processing begins, diable all the action buttons.
         ButtonOKConvert.Enabled = False
-        ToolStripMenuItem5.Enabled = False
+        ConvertToolStripMenuItem.Enabled = False
         ButtonPreview.Enabled = False
-        ToolStripMenuItem4.Enabled = False
+        PreviewToolStripMenuItem.Enabled = False
 
         ButtonOKSplit.Enabled = False
-        ToolStripMenuItem6.Enabled = False
+        SplitToolStripMenuItem.Enabled = False
         ButtonOKCombine.Enabled = False
-        ToolStripMenuItem7.Enabled = False
+        CombineToolStripMenuItem.Enabled = False
 
         ButtonAbort.Visible = True
         Cursor = Cursors.WaitCursor
@@ -215,15 +215,15 @@ Partial Public Class Form1
                         If MessageBox.Show("OK to abort the process?", "Stop", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             ButtonAbort.Visible = False
                             ButtonOKConvert.Enabled = True
-                            ToolStripMenuItem5.Enabled = True
+                            ConvertToolStripMenuItem.Enabled = True
                             ButtonOKSplit.Enabled = True
-                            ToolStripMenuItem6.Enabled = True
+                            SplitToolStripMenuItem.Enabled = True
                             If filenamearray.GetUpperBound(0) > 0 Then
                                 ButtonOKCombine.Enabled = True
                             End If
-                            ToolStripMenuItem7.Enabled = True
+                            CombineToolStripMenuItem.Enabled = True
                             ButtonPreview.Enabled = True
-                            ToolStripMenuItem4.Enabled = True
+                            PreviewToolStripMenuItem.Enabled = True
                             ToolStripProgressBar1.Visible = False
                             ToolStripProgressBar2.Visible = False
                             LabelFile.Text = ""
@@ -328,13 +328,13 @@ Partial Public Class Form1
                         LabelFile.Text = ""
                         ButtonAbort.Visible = False
                         ButtonOKConvert.Enabled = True
-                        ToolStripMenuItem5.Enabled = True
+                        ConvertToolStripMenuItem.Enabled = True
                         ButtonOKSplit.Enabled = True
-                        ToolStripMenuItem6.Enabled = True
+                        SplitToolStripMenuItem.Enabled = True
                         ButtonOKCombine.Enabled = True
-                        ToolStripMenuItem7.Enabled = True
+                        CombineToolStripMenuItem.Enabled = True
                         ButtonPreview.Enabled = True
-                        ToolStripMenuItem4.Enabled = True
+                        PreviewToolStripMenuItem.Enabled = True
                         Exit Sub
                     End If
 
@@ -415,13 +415,13 @@ Partial Public Class Form1
                                 LabelFile.Text = ""
                                 ButtonAbort.Visible = False
                                 ButtonOKConvert.Enabled = True
-                                ToolStripMenuItem5.Enabled = True
+                                ConvertToolStripMenuItem.Enabled = True
                                 ButtonOKSplit.Enabled = True
-                                ToolStripMenuItem6.Enabled = True
+                                SplitToolStripMenuItem.Enabled = True
                                 ButtonOKCombine.Enabled = True
-                                ToolStripMenuItem7.Enabled = True
+                                CombineToolStripMenuItem.Enabled = True
                                 ButtonPreview.Enabled = True
-                                ToolStripMenuItem4.Enabled = True
+                                PreviewToolStripMenuItem.Enabled = True
                                 Exit Sub
                             End If
 
@@ -515,17 +515,17 @@ Partial Public Class Form1
         ButtonAbort.Visible = False
 
         ButtonOKConvert.Enabled = True
-        ToolStripMenuItem5.Enabled = True
+        ConvertToolStripMenuItem.Enabled = True
 
         ButtonOKSplit.Enabled = True
-        ToolStripMenuItem6.Enabled = True
+        SplitToolStripMenuItem.Enabled = True
         ' Combine is re-enabled only when more than one file is loaded.
         If filenamearray.GetUpperBound(0) > 0 Then
             ButtonOKCombine.Enabled = True
         End If
-        ToolStripMenuItem7.Enabled = True
+        CombineToolStripMenuItem.Enabled = True
         ButtonPreview.Enabled = True
-        ToolStripMenuItem4.Enabled = True
+        PreviewToolStripMenuItem.Enabled = True
 
         ' The log notice appears only when errors were written, the run was not aborted, and it
         ' was not a preview.

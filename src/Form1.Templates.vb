@@ -139,7 +139,7 @@ Partial Public Class Form1
         openlastprocessedfile()
     End Sub
 
-    Private Sub ToolStripMenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem11.Click
+    Private Sub OpenLastProcessedFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenLastProcessedFileToolStripMenuItem.Click
         openlastprocessedfile()
     End Sub
 
@@ -361,7 +361,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFileView2.Click
+    Private Sub ButtonFileView2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFileView2.Click
         openreviewfiles()
     End Sub
 

@@ -86,7 +86,7 @@ Partial Public Class Form1
         ButtonMenuSetup.Refresh()
     End Sub
 
-    Private Sub ButtonMenuAbout_Paint(sender As Object, e As PaintEventArgs) Handles ButtonMenuSetup.Paint
+    Private Sub ButtonMenuSetup_Paint(sender As Object, e As PaintEventArgs) Handles ButtonMenuSetup.Paint
         Try
             ' Same border rule as the Help button.
             If ButtonMenuSetup.Enabled = True Then
@@ -147,7 +147,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
+    Private Sub FAQToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FAQToolStripMenuItem.Click
         Try
             ' The URL goes to the default browser.
             openassociated("http://vendor.example/faq/reformat.html")
@@ -157,7 +157,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
+    Private Sub UpgradeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UpgradeToolStripMenuItem.Click
         Try
             openassociated("http://vendor.example/updates/reformat.html")
         Catch ex As Exception
@@ -165,7 +165,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
+    Private Sub WebsiteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WebsiteToolStripMenuItem.Click
         Try
             openassociated("http://www.vendor.example")
         Catch ex As Exception
@@ -377,19 +377,19 @@ Partial Public Class Form1
 
 #Region "Conversion menu items"
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
+    Private Sub PreviewToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PreviewToolStripMenuItem.Click
         conversionpreview()
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem5.Click
+    Private Sub ConvertToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConvertToolStripMenuItem.Click
         conversionconvert()
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem6.Click
+    Private Sub SplitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SplitToolStripMenuItem.Click
         conversionsplit()
     End Sub
 
-    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
+    Private Sub CombineToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CombineToolStripMenuItem.Click
         conversioncombine()
     End Sub
 
@@ -400,7 +400,7 @@ Partial Public Class Form1
     End Sub
 
 #Region "File info"
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles ButtonFileInfo.Click
+    Private Sub ButtonFileInfo_Click(sender As Object, e As EventArgs) Handles ButtonFileInfo.Click
         ' Matched by Shutdown at the end, after the codec is disposed.
         RasterCodecs.Startup()
         Dim codec As New RasterCodecs
@@ -489,7 +489,7 @@ Partial Public Class Form1
 #End Region
 
 #Region "Backup files"
-    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
+    Private Sub BackupInformationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BackupInformationToolStripMenuItem.Click
         Try
             Dim mes As String
             ' Shows how many files the backup folder holds, counting only top-level files.
@@ -500,7 +500,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem9.Click
+    Private Sub BackupOpenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BackupOpenToolStripMenuItem.Click
         OpenFileDialogBackup.Filter = "All files (*.*)|*.*"
         OpenFileDialogBackup.FilterIndex = 1
         ' Opens in the backup folder so its files can be browsed.
@@ -508,7 +508,7 @@ Partial Public Class Form1
         OpenFileDialogBackup.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem10_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem10.Click
+    Private Sub BackupClearToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BackupClearToolStripMenuItem.Click
         Try
 
             Dim mes As String
@@ -588,11 +588,11 @@ Partial Public Class Form1
         bb = openview(view_filename, view_currentpage + 1)
     End Sub
 
-    Private Sub NextPageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NextPageToolStripMenuItem.Click
+    Private Sub OpenFilesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenFilesToolStripMenuItem.Click
         open_initialfiles()
     End Sub
 
-    Private Sub NextPageToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles NextPageToolStripMenuItem1.Click
+    Private Sub NextPageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NextPageToolStripMenuItem.Click
         Dim bb As Boolean
         bb = openview(view_filename, view_currentpage + 1)
     End Sub

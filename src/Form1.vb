@@ -159,9 +159,9 @@ Partial Public Class Form1
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents NextPageToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NextPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenLastCreatedFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenLastProcessedFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OtherSoftwareToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ButtonMenuTemplates As System.Windows.Forms.Button
     Friend WithEvents ContextMenuStripTemplates As System.Windows.Forms.ContextMenuStrip

@@ -41,7 +41,7 @@ Public Class FormCrop
         TextBoxCropLeft.Focus()
     End Sub
 
-    Private Sub FormTemplate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FormCrop_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Any other value of metrcs shows inches.
         If metrcs = "centimeters" Then
             LabelCropLeft.Text = "Left (cm)"

@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class FormHelpAppendPDF
 
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FormHelpAppendPDF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim sTitle As String = "Append PDF Files, Re-arrange Pages"
         Dim sHelp As String
         Dim s As String = Application.StartupPath

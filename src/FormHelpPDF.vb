@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class FormHelpPDF
 
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FormHelpPDF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim sTitle As String = "Image-to-PDF Conversion"
         Dim sHelp As String
         Dim s As String = Application.StartupPath

@@ -48,7 +48,7 @@ Public Class FormImage
     End Sub
 
 
-    Private Sub FormTemplate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormImage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         ' Items must be added before any SelectedIndex is set, because an index past Count throws.

@@ -52,7 +52,7 @@ Public Class FormInvert
         Me.Close()
     End Sub
 
-    Private Sub FormTemplate_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormInvert_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         ' Saved settings are list indexes, so reordering these items changes their meaning.
         ComboBoxThreshold.Items.Add("Theshold 50")

@@ -11,7 +11,7 @@ Public Class FormOtherSoftware
 
     End Sub
 
-    Private Sub Form3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormOtherSoftware_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim TextHelp As String = "Other Daldanor graphics software"
 
         Dim L As String

@@ -45,7 +45,7 @@ Public Class FormResizeCanvas
         TextBoxSizeWidth.Focus()
     End Sub
 
-    Private Sub FormTemplate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FormResizeCanvas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         If metrcs = "Inches" Then
             ComboBoxImageSize.Items.Add("Absolute (Inches)")
             ComboBoxImageSize.Items.Add("Add/deduct (Inches)")

@@ -38,7 +38,7 @@ Public Class FormResolution
     TextBoxResolutionX.Focus()
   End Sub
 
-  Private Sub FormTemplate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+  Private Sub FormResolution_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
     ComboBoxResampling.Items.Add("With resampling (default)")
     ComboBoxResampling.Items.Add("Without resampling")

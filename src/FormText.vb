@@ -68,7 +68,7 @@ Public Class FormText
         TextBoxAnnotation.Focus()
     End Sub
 
-    Private Sub FormTemplate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormText_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ComboBoxAnnotation.Items.Add("Horizontal bottom center")
         ComboBoxAnnotation.Items.Add("Horizontal bottom left")
         ComboBoxAnnotation.Items.Add("Horizontal bottom right")
@@ -137,7 +137,7 @@ Public Class FormText
     ''' Backspace, digits, minus and the separator character are let through. Every other key is
     ''' discarded.
     ''' </summary>
-    Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxLeft.KeyPress
+    Private Sub TextBoxLeft_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxLeft.KeyPress
         Try
             If e.KeyChar = Convert.ToChar(Keys.Back) Then
                 'bypass if the back key (backspace) was pressed
@@ -154,11 +154,11 @@ Public Class FormText
         End Try
     End Sub
 
-    Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxLeft.TextChanged
+    Private Sub TextBoxLeft_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxLeft.TextChanged
 
     End Sub
 
-    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxTop.KeyPress
+    Private Sub TextBoxTop_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxTop.KeyPress
         Try
             If e.KeyChar = Convert.ToChar(Keys.Back) Then
                 'bypass if the back key (backspace) was pressed
@@ -175,7 +175,7 @@ Public Class FormText
         End Try
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTop.TextChanged
+    Private Sub TextBoxTop_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxTop.TextChanged
 
     End Sub
 
@@ -229,7 +229,7 @@ Public Class FormText
         ButtonOK.Focus()
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxTextTransparency.SelectedIndexChanged
+    Private Sub ComboBoxTextTransparency_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxTextTransparency.SelectedIndexChanged
 
     End Sub
 

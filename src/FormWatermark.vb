@@ -37,7 +37,7 @@ Public Class FormWatermark
         TextBoxWatermark.Focus()
     End Sub
 
-    Private Sub FormTemplate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormWatermark_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ComboBoxWatermarkStyle.Items.Add("Solid letters - regular")
         ComboBoxWatermarkStyle.Items.Add("Outline letters - regular")
         ComboBoxWatermarkStyle.Items.Add("Solid letters - large")

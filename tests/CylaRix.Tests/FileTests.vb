@@ -96,11 +96,11 @@ Public Class FileTests
         Directory.CreateDirectory(CylaRix.backupfolder)
         File.WriteAllText(IO.Path.Combine(CylaRix.backupfolder, "old.tif"), "")
         MainWindow.Answer("Delete backup files", DialogResult.No)
-        form.ToolStripMenuItem10.PerformClick()
+        form.BackupClearToolStripMenuItem.PerformClick()
         Assert.NotEmpty(Directory.GetFiles(CylaRix.backupfolder))
         MainWindow.Answer("Delete backup files", DialogResult.Yes, "Do you wish")
         Dim second = MainWindow.Answer("Delete backup files", DialogResult.Yes, "Just to be sure")
-        form.ToolStripMenuItem10.PerformClick()
+        form.BackupClearToolStripMenuItem.PerformClick()
         Assert.NotNull(second())
         Assert.Empty(Directory.GetFiles(CylaRix.backupfolder))
     End Sub

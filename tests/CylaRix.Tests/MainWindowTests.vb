@@ -35,7 +35,7 @@ Public Class MainWindowTests
             main.Form.HelpToolStripMenuItem2.PerformClick()
             main.Form.SaveFileDialog1.FileName = last
             main.Form.OpenLastCreatedFileToolStripMenuItem.PerformClick()
-            main.Form.ToolStripMenuItem3.PerformClick()
+            main.Form.FAQToolStripMenuItem.PerformClick()
             Dim waited = Stopwatch.StartNew
             While (Not File.Exists(opened) OrElse File.ReadAllLines(opened).Length < 3) AndAlso waited.ElapsedMilliseconds < 5000
                 Threading.Thread.Sleep(50)
