@@ -27,7 +27,7 @@ Partial Public Class Form1
 
         Dim sourcefilefull As String
         Dim selbitindex As Integer
-        Dim dungspeicher As Integer
+        Dim sourceformat As Integer
 
         Dim textpagerange As String
         Dim textpagerange2 As String
@@ -476,16 +476,16 @@ Partial Public Class Form1
                     bit = 24
                 End If
 
-                dungspeicher = info.Format
+                sourceformat = info.Format
 
                 ' -1 keeps the source format. 0 keeps it only if it is in the multi-page list,
                 ' else uses 29 for 1-bit or 17 for deeper images.
                 If format = -1 Then
-                    format = dungspeicher
+                    format = sourceformat
                 ElseIf format = 0 Then
-                    selbitindex = Array.BinarySearch(array_single_options, dungspeicher, CaseInsensitiveComparer.Default)
+                    selbitindex = Array.BinarySearch(array_single_options, sourceformat, CaseInsensitiveComparer.Default)
                     If selbitindex >= 0 Then
-                        format = dungspeicher
+                        format = sourceformat
                     Else
                         If bit = 1 Then
                             format = 29

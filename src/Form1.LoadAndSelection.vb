@@ -105,7 +105,7 @@ Partial Public Class Form1
                 Dim selected1() As DataRow
                 selected1 = preferences_dataTable.Select("True")
                 ' metr stays 0 when the table has no rows, and 0 makes the region decide the unit
-                ' below. An exception before the Select Case leaves metrcs unchanged.
+                ' below. An exception before the Select Case leaves metrics unchanged.
                 Dim metr As Integer = 0
                 For Each dr In selected1
 
@@ -118,12 +118,12 @@ Partial Public Class Form1
                 Next
                 Select Case metr
                     Case 0
-                        metrcs = ""
+                        metrics = ""
                     Case 1
-                        metrcs = "Inches"
+                        metrics = "Inches"
                         cm = 1
                     Case 2
-                        metrcs = "centimeters"
+                        metrics = "centimeters"
                         cm = 2.54
                 End Select
                 preferences.Clear()
@@ -164,21 +164,21 @@ Partial Public Class Form1
             errorcode = 3
 
 
-            ' metrcs is empty only when the saved Metrics value is 0 or no settings were read. In
+            ' metrics is empty only when the saved Metrics value is 0 or no settings were read. In
             ' that case the region chooses both the unit and cm.
-            If metrcs = "" Then
+            If metrics = "" Then
                 Dim ri As RegionInfo = RegionInfo.CurrentRegion
                 If ri.IsMetric Then
                     cm = 2.54
-                    metrcs = "centimeters"
+                    metrics = "centimeters"
                 Else
                     cm = 1
-                    metrcs = "Inches"
+                    metrics = "Inches"
                 End If
             End If
-            If metrcs = "" Then
+            If metrics = "" Then
                 cm = 1
-                metrcs = "Inches"
+                metrics = "Inches"
             End If
             Try
                 Dim ciCurr As CultureInfo = CultureInfo.CurrentCulture

@@ -368,16 +368,16 @@ Partial Public Class Form1
                 s = ModuleMain.specs(2, 0) & " x " & ModuleMain.specs(2, 1)
             Case 3
                 s = "Left = " & ModuleMain.specs(3, 0) & vbCrLf & "Top = " & ModuleMain.specs(3, 1) & vbCrLf & "Right = " & ModuleMain.specs(3, 2) & vbCrLf & "Bottom = " & ModuleMain.specs(3, 3)
-                s = s & vbCrLf & ModuleMain.metrcs
+                s = s & vbCrLf & ModuleMain.metrics
             Case 4
                 s = ModuleMain.specs(4, 0) & " x  " & ModuleMain.specs(4, 1) & vbCrLf & ModuleMain.specs(4, 2) & " x " & ModuleMain.specs(4, 3)
-                s = s & vbCrLf & ModuleMain.metrcs
+                s = s & vbCrLf & ModuleMain.metrics
             Case 5
                 s = "Left = " & ModuleMain.specs(5, 0) & vbCrLf & "Top = " & ModuleMain.specs(5, 1)
-                s = s & vbCrLf & ModuleMain.metrcs
+                s = s & vbCrLf & ModuleMain.metrics
             Case 6
                 s = "Width = " & ModuleMain.specs(6, 0) & vbCrLf & "Height = " & ModuleMain.specs(6, 1)
-                s = s & vbCrLf & ModuleMain.metrcs
+                s = s & vbCrLf & ModuleMain.metrics
             Case 7
                 s = "Width = " & ModuleMain.specs(7, 0) & vbCrLf & "Height = " & ModuleMain.specs(7, 1)
                 s = s & vbCrLf & ModuleMain.specs(7, 4)

@@ -548,7 +548,7 @@ Partial Public Class Form1
 
     End Sub
     ''' <summary>
-    ''' Returns True only when the loaded image's OriginalFormat is in surr. A load failure returns
+    ''' Returns True only when the loaded image's OriginalFormat is in tiffformats. A load failure returns
     ''' False.
     ''' </summary>
     Public Function getfileinfo(ByVal filename As String) As Boolean
@@ -559,10 +559,10 @@ Partial Public Class Form1
             _image = myCodecs.Load(filename)
 
             ' Array.BinarySearch needs this list kept in ascending order.
-            Dim surr() As Integer = {3, 11, 17, 22, 24, 25, 27, 28, 29, 87, 93, 94, 95}
+            Dim tiffformats() As Integer = {3, 11, 17, 22, 24, 25, 27, 28, 29, 87, 93, 94, 95}
             Dim f As Integer = _image.OriginalFormat
             ' For Integer values the comparer falls back to ordinary numeric comparison.
-            Dim i As Integer = Array.BinarySearch(surr, f, System.Collections.CaseInsensitiveComparer.Default)
+            Dim i As Integer = Array.BinarySearch(tiffformats, f, System.Collections.CaseInsensitiveComparer.Default)
 
             If Not _image Is Nothing Then
                 _image.Dispose()

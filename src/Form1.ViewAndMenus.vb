@@ -453,16 +453,16 @@ Partial Public Class Form1
                         End If
                     End If
                 Next
-                Dim strippyp As String
+                Dim striptype As String
                 ' One strip when RowsPerStrip equals ImageLength. If neither tag is present, both
                 ' stay 0 and the file is reported as single-strip.
                 If strip2 = strip1 Then
-                    strippyp = "Single-strip"
+                    striptype = "Single-strip"
                 Else
-                    strippyp = "Multi-strip"
+                    striptype = "Multi-strip"
                 End If
                 inf = inf + "Fillorder" + vbTab + CStr(fillorder) + ControlChars.CrLf
-                inf = inf + "Strips" + vbTab + strippyp + ControlChars.CrLf
+                inf = inf + "Strips" + vbTab + striptype + ControlChars.CrLf
                 If img Is Nothing = False Then
                     img.Dispose()
                     img = Nothing

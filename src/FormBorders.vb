@@ -31,7 +31,7 @@ Public Class FormBorders
     End Sub
 
     Private Sub FormBorders_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim unit As String = If(metrcs = "centimeters", " (cm)", " (Inch)")
+        Dim unit As String = If(metrics = "centimeters", " (cm)", " (Inch)")
         LabelBorderLeft.Text = "Left" & unit
         LabelBorderTop.Text = "Top" & unit
         LabelBorderRight.Text = "Right" & unit

@@ -42,8 +42,8 @@ Public Class FormCrop
     End Sub
 
     Private Sub FormCrop_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' Any other value of metrcs shows inches.
-        If metrcs = "centimeters" Then
+        ' Any other value of metrics shows inches.
+        If metrics = "centimeters" Then
             LabelCropLeft.Text = "Left (cm)"
             LabelCropTop.Text = "Top (cm)"
             LabelCropWidth.Text = "Width (cm)"

@@ -61,7 +61,7 @@ Public Class FormImage
         ComboBoxImageTransparency.Items.Add("10% Opaque")
         ComboBoxImageTransparency.SelectedIndex = 0
 
-        If metrcs = "centimeters" Then
+        If metrics = "centimeters" Then
             LabelInsertImageLeft.Text = "Left (cm)"
             LabelInsertImageTop.Text = "Top (cm)"
             LabelInsertImageWidth.Text = "Width (cm)"

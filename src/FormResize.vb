@@ -46,7 +46,7 @@ Public Class FormResize
     End Sub
 
     Private Sub FormResize_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        If metrcs = "Inches" Then
+        If metrics = "Inches" Then
             ComboBoxImageSize.Items.Add("Inches")
             ComboBoxImageSize.Items.Add("Pixels")
             ComboBoxImageSize.Items.Add("Percent (Whole number)")
@@ -58,7 +58,7 @@ Public Class FormResize
             ComboBoxImageSize.Items.Add("Add/Deduct (Centimeters)")
         End If
         ComboBoxImageSize.SelectedIndex = 0
-        If metrcs = "centimeters" Then
+        If metrics = "centimeters" Then
             LabelWidth.Text = "Width (cm)"
             LabelHeight.Text = "Height (cm)"
         Else
@@ -240,7 +240,7 @@ Public Class FormResize
         Select Case ComboBoxImageSize.SelectedIndex
 
             Case 0
-                If metrcs = "centimeters" Then
+                If metrics = "centimeters" Then
                     LabelWidth.Text = "Width (cm)"
                     LabelHeight.Text = "Height (cm)"
                 Else
@@ -265,7 +265,7 @@ Public Class FormResize
             Case 3
 
 
-                If metrcs = "centimeters" Then
+                If metrics = "centimeters" Then
                     LabelWidth.Text = "Width: Add/deduct (cm)"
                     LabelHeight.Text = "Height: Add/deduct (cm)"
                 Else

@@ -46,7 +46,7 @@ Public Class FormResizeCanvas
     End Sub
 
     Private Sub FormResizeCanvas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        If metrcs = "Inches" Then
+        If metrics = "Inches" Then
             ComboBoxImageSize.Items.Add("Absolute (Inches)")
             ComboBoxImageSize.Items.Add("Add/deduct (Inches)")
         Else
@@ -62,7 +62,7 @@ Public Class FormResizeCanvas
         ComboBoxAlignment.Items.Add("Center)")
         ComboBoxAlignment.SelectedIndex = 0
 
-        If metrcs = "centimeters" Then
+        If metrics = "centimeters" Then
             LabelWidth.Text = "Width (cm)"
             LabelHeight.Text = "Height (cm)"
         Else
@@ -124,7 +124,7 @@ Public Class FormResizeCanvas
         ' load.
         Select Case ComboBoxImageSize.SelectedIndex
             Case 0
-                If metrcs = "centimeters" Then
+                If metrics = "centimeters" Then
                     LabelWidth.Text = "Width (cm)"
                     LabelHeight.Text = "Height (cm)"
                 Else
@@ -132,7 +132,7 @@ Public Class FormResizeCanvas
                     LabelHeight.Text = "Height (inch)"
                 End If
             Case 1
-                If metrcs = "centimeters" Then
+                If metrics = "centimeters" Then
                     LabelWidth.Text = "Width: Add/deduct (cm)"
                     LabelHeight.Text = "Height: Add/Deduct (cm)"
                 Else

@@ -27,7 +27,7 @@ Public Class FormShift
     End Sub
 
     Private Sub FormShift_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim unit As String = If(metrcs = "centimeters", " (cm)", " (Inch)")
+        Dim unit As String = If(metrics = "centimeters", " (cm)", " (Inch)")
         LabelShiftHorizontal.Text = "Horizontal" & unit
         LabelShiftVertical.Text = "Vertical" & unit
         TextBoxShiftHorizontal.Text = specs(5, 0)

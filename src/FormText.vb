@@ -104,8 +104,8 @@ Public Class FormText
         ComboBoxTextTransparency.Items.Add("10% Opaque")
         ComboBoxTextTransparency.SelectedIndex = 0
 
-        ' metrcs only changes the label. The numbers typed below are never converted.
-        If metrcs = "centimeters" Then
+        ' metrics only changes the label. The numbers typed below are never converted.
+        If metrics = "centimeters" Then
             GroupBoxAnnotationCustom.Text = "Custom placement (cm)"
         Else
             GroupBoxAnnotationCustom.Text = "Custom placement (inch)"

@@ -91,7 +91,7 @@ Public Class FormView
                 codecs = New RasterCodecs
 
                 ' Bild anzeigen
-                Dim tashneInfo As CodecsImageInfo = codecs.GetInformation(dateiname, True)
+                Dim imageinfo As CodecsImageInfo = codecs.GetInformation(dateiname, True)
 
                 Dim bild As RasterImage = codecs.Load(dateiname)
                 bild.Page = seitennummer
@@ -111,7 +111,7 @@ Public Class FormView
 
 
                 ' Example: 153600 bytes on disk show as "150.0 KB".
-                frmView.ToolStripStatusLabel1.Text = "  Resolution: " & tashneInfo.XResolution & "x" & tashneInfo.YResolution & "  " & tashneInfo.Width & "x" & tashneInfo.Height & " Pixels   Size: " & Format(tashneInfo.SizeDisk / 1024, "0.0") & " KB   Format: " & tashneInfo.Format.ToString & "  Pages: " & tashneInfo.TotalPages
+                frmView.ToolStripStatusLabel1.Text = "  Resolution: " & imageinfo.XResolution & "x" & imageinfo.YResolution & "  " & imageinfo.Width & "x" & imageinfo.Height & " Pixels   Size: " & Format(imageinfo.SizeDisk / 1024, "0.0") & " KB   Format: " & imageinfo.Format.ToString & "  Pages: " & imageinfo.TotalPages
                 RasterCodecs.Shutdown()
 
                 ' The input box next suggests the page after the one shown; after the last page
@@ -159,7 +159,7 @@ Public Class FormView
             codecs = New RasterCodecs
 
             ' Bild anzeigen
-            Dim tashneInfo As CodecsImageInfo = codecs.GetInformation(dateiname, True)
+            Dim imageinfo As CodecsImageInfo = codecs.GetInformation(dateiname, True)
 
             Dim bild As RasterImage = codecs.Load(dateiname)
             bild.Page = pagenumber
@@ -175,7 +175,7 @@ Public Class FormView
             If frmView.PictureBox1.Image IsNot Nothing Then frmView.PictureBox1.Image.Dispose()
             frmView.PictureBox1.Image = bmpview.GetThumbnailImage(frmView.PictureBox1.Width, frmView.PictureBox1.Height, Nothing, IntPtr.Zero)
 
-            frmView.ToolStripStatusLabel1.Text = "  Resolution: " & tashneInfo.XResolution & "x" & tashneInfo.YResolution & "  Size: " & tashneInfo.SizeDisk & "  Format: " & tashneInfo.Format.ToString & "  Pages: " & tashneInfo.TotalPages
+            frmView.ToolStripStatusLabel1.Text = "  Resolution: " & imageinfo.XResolution & "x" & imageinfo.YResolution & "  Size: " & imageinfo.SizeDisk & "  Format: " & imageinfo.Format.ToString & "  Pages: " & imageinfo.TotalPages
             RasterCodecs.Shutdown()
 
         Catch ex As Exception

@@ -117,7 +117,7 @@ Module ModuleMain
     ''' Both bounds are highest indexes, giving 16 by 21 slots, 336 strings in all.
     ''' </summary>
     Public specs(15, 20) As String
-    Public metrcs As String = ""
+    Public metrics As String = ""
     Public overwritefiles As Boolean = False
     Public separator As String = "."
 

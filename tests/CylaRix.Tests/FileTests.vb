@@ -151,7 +151,7 @@ Public Class FileTests
     <Fact>
     Public Sub SetupIsSavedAndReadAtTheNextStart()
         Dim kept = If(File.Exists(CylaRix.setup1), File.ReadAllText(CylaRix.setup1), Nothing)
-        Dim filter = CylaRix.defaultfilter, suffix = CylaRix.defaultsuffix, overwrite = CylaRix.overwritefiles, units = CylaRix.metrcs
+        Dim filter = CylaRix.defaultfilter, suffix = CylaRix.defaultsuffix, overwrite = CylaRix.overwritefiles, units = CylaRix.metrics
         Try
             Dim setup As New CylaRix.FormSetup
             setup.Show()
@@ -166,12 +166,12 @@ Public Class FileTests
                 Assert.Equal("*.png", restarted.ComboBoxFilter.Text)
                 Assert.True(restarted.CheckBoxOverwriteFiles.Checked)
                 Assert.Equal("_p01", CylaRix.defaultsuffix)
-                Assert.Equal("Inches", CylaRix.metrcs)
+                Assert.Equal("Inches", CylaRix.metrics)
             End Using
         Finally
             If kept Is Nothing Then File.Delete(CylaRix.setup1) Else File.WriteAllText(CylaRix.setup1, kept)
             CylaRix.frmMain = form
-            CylaRix.defaultfilter = filter : CylaRix.defaultsuffix = suffix : CylaRix.overwritefiles = overwrite : CylaRix.metrcs = units
+            CylaRix.defaultfilter = filter : CylaRix.defaultsuffix = suffix : CylaRix.overwritefiles = overwrite : CylaRix.metrics = units
         End Try
     End Sub
 End Class

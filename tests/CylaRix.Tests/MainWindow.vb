@@ -126,6 +126,6 @@ Public Module Options
 
     ''' <summary>Pixels per unit of the options' measures: the unit is inches or centimetres.</summary>
     Public Function PerUnit(dpi As Integer) As Double
-        Return If(CylaRix.metrcs = "Inches", dpi, dpi / 2.54)
+        Return If(CylaRix.metrics = "Inches", dpi, dpi / 2.54)
     End Function
 End Module
