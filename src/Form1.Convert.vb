@@ -56,8 +56,8 @@ Partial Public Class Form1
 
         ' Must stay sorted ascending, because it is searched with Array.BinarySearch. A format
         ' code found here is one this method lets receive several pages. Any other code is treated
-        ' as single-page and is replaced by 29 or 17 when pages are appended.
-        array_single_options = New Integer(12) {3, 11, 17, 22, 24, 25, 27, 28, 29, 87, 93, 94, 95}
+        ' as single-page and is replaced by CcittGroup4 or TifLzw when pages are appended.
+        array_single_options = New Integer(12) {RasterImageFormat.Tif, RasterImageFormat.TifJpeg, RasterImageFormat.TifLzw, RasterImageFormat.TifJpeg411, RasterImageFormat.TifJpeg422, RasterImageFormat.Ccitt, RasterImageFormat.CcittGroup31Dim, RasterImageFormat.CcittGroup32Dim, RasterImageFormat.CcittGroup4, RasterImageFormat.TifPackBits, RasterImageFormat.TifYcc, RasterImageFormat.TifLzwYcc, RasterImageFormat.TifPackbitsYcc}
         selbitindex = -1
         bits_min = 0
 
@@ -460,14 +460,14 @@ Partial Public Class Form1
                 Else
                     bit = Math.Max(bits_sel, bits_min)
                 End If
-                ' Formats 27 and 29 are given only 1-bit images. Deeper images go to format 17,
-                ' and format 11 is never saved below 24 bits.
-                If format = 27 Or format = 29 Then
+                ' CcittGroup31Dim and CcittGroup4 are given only 1-bit images. Deeper images go to TifLzw,
+                ' and TifJpeg is never saved below 24 bits.
+                If format = RasterImageFormat.CcittGroup31Dim Or format = RasterImageFormat.CcittGroup4 Then
                     If bit > 1 Then
-                        format = 17
+                        format = RasterImageFormat.TifLzw
                     End If
                 End If
-                If format = 11 Then
+                If format = RasterImageFormat.TifJpeg Then
                     If bit < 24 Then
                         bit = 24
                     End If
@@ -479,7 +479,7 @@ Partial Public Class Form1
                 sourceformat = info.Format
 
                 ' -1 keeps the source format. 0 keeps it only if it is in the multi-page list,
-                ' else uses 29 for 1-bit or 17 for deeper images.
+                ' else uses CcittGroup4 for 1-bit or TifLzw for deeper images.
                 If format = -1 Then
                     format = sourceformat
                 ElseIf format = 0 Then
@@ -488,15 +488,15 @@ Partial Public Class Form1
                         format = sourceformat
                     Else
                         If bit = 1 Then
-                            format = 29
+                            format = RasterImageFormat.CcittGroup4
                         Else
-                            format = 17
+                            format = RasterImageFormat.TifLzw
                         End If
                     End If
                 End If
                 If bit > 1 Then
-                    If format = 25 Or format = 27 Or format = 28 Or format = 29 Then
-                        format = 17
+                    If format = RasterImageFormat.Ccitt Or format = RasterImageFormat.CcittGroup31Dim Or format = RasterImageFormat.CcittGroup32Dim Or format = RasterImageFormat.CcittGroup4 Then
+                        format = RasterImageFormat.TifLzw
                     End If
                 End If
 
@@ -532,20 +532,20 @@ Partial Public Class Form1
 
                 If meth <> "combine" Then
                 Else
-                    If format = 21 Or format = 22 Or format = 23 Or format = 24 Or format = 98 Or format = 101 Then
-                        format = 11
+                    If format = RasterImageFormat.Jpeg411 Or format = RasterImageFormat.TifJpeg411 Or format = RasterImageFormat.Jpeg422 Or format = RasterImageFormat.TifJpeg422 Or format = RasterImageFormat.ExifJpeg422 Or format = RasterImageFormat.ExifJpeg411 Then
+                        format = RasterImageFormat.TifJpeg
                     End If
                 End If
 
-                ' Appending needs a format from the list. Any other format is swapped for 29
-                ' (1-bit) or 17.
+                ' Appending needs a format from the list. Any other format is swapped for CcittGroup4
+                ' (1-bit) or TifLzw.
                 If pageMode = CodecsSavePageMode.Append Or meth = "combine" Then
                     selbitindex = Array.BinarySearch(array_single_options, format, CaseInsensitiveComparer.Default)
                     If selbitindex < 0 Then
                         If bit = 1 Then
-                            format = 29
+                            format = RasterImageFormat.CcittGroup4
                         Else
-                            format = 17
+                            format = RasterImageFormat.TifLzw
                         End If
                     End If
                 End If

@@ -559,7 +559,7 @@ Partial Public Class Form1
             _image = myCodecs.Load(filename)
 
             ' Array.BinarySearch needs this list kept in ascending order.
-            Dim tiffformats() As Integer = {3, 11, 17, 22, 24, 25, 27, 28, 29, 87, 93, 94, 95}
+            Dim tiffformats() As Integer = {RasterImageFormat.Tif, RasterImageFormat.TifJpeg, RasterImageFormat.TifLzw, RasterImageFormat.TifJpeg411, RasterImageFormat.TifJpeg422, RasterImageFormat.Ccitt, RasterImageFormat.CcittGroup31Dim, RasterImageFormat.CcittGroup32Dim, RasterImageFormat.CcittGroup4, RasterImageFormat.TifPackBits, RasterImageFormat.TifYcc, RasterImageFormat.TifLzwYcc, RasterImageFormat.TifPackbitsYcc}
             Dim f As Integer = _image.OriginalFormat
             ' For Integer values the comparer falls back to ordinary numeric comparison.
             Dim i As Integer = Array.BinarySearch(tiffformats, f, System.Collections.CaseInsensitiveComparer.Default)

@@ -1,3 +1,4 @@
+Imports Leadtools
 Imports System.IO
 
 Partial Public Class Form1
@@ -364,17 +365,17 @@ Partial Public Class Form1
                     Case 0
                         selectedformatcode = 0
                     Case 1
-                        selectedformatcode = 29
+                        selectedformatcode = RasterImageFormat.CcittGroup4
                     Case 2
-                        selectedformatcode = 27
+                        selectedformatcode = RasterImageFormat.CcittGroup31Dim
                     Case 3
-                        selectedformatcode = 17
+                        selectedformatcode = RasterImageFormat.TifLzw
                     Case 4
-                        selectedformatcode = 11
+                        selectedformatcode = RasterImageFormat.TifJpeg
                     Case 5
-                        selectedformatcode = 87
+                        selectedformatcode = RasterImageFormat.TifPackBits
                     Case 6
-                        selectedformatcode = 3
+                        selectedformatcode = RasterImageFormat.Tif
                     ' Without a compression selection, selectedformatcode keeps whatever value it
                     ' had before.
                     Case Else
@@ -387,28 +388,28 @@ Partial Public Class Form1
 
             Case Is = 2
 
-                selectedformatcode = 2
+                selectedformatcode = RasterImageFormat.Gif
                 newextension = ".gif"
                 savefilter = "GIF files (*.gif)|*.gif|All files (*.*)|*.*"
                 addextensiondefault = True
 
             Case Is = 3
 
-                selectedformatcode = 75
+                selectedformatcode = RasterImageFormat.Png
                 newextension = ".png"
                 savefilter = "PNG files (*.png)|*.png|All files (*.*)|*.*"
                 addextensiondefault = True
 
             Case Is = 4
 
-                selectedformatcode = 6
+                selectedformatcode = RasterImageFormat.Bmp
                 newextension = ".bmp"
                 savefilter = "BMP files (*.bmp)|*.bmp|All files (*.*)|*.*"
                 addextensiondefault = True
 
             Case Is = 5
 
-                selectedformatcode = 10
+                selectedformatcode = RasterImageFormat.Jpeg
                 newextension = ".jpg"
                 savefilter = "JPEG files (*.jpg)|*.jpg|All files (*.*)|*.*"
                 addextensiondefault = True
@@ -432,21 +433,21 @@ Partial Public Class Form1
                     savefilter = "All files (*.*)|*.*"
                     addextensiondefault = True
                     Select Case selectedformatcode
-                        Case 1
+                        Case RasterImageFormat.Pcx
                             newextension = ".pcx"
-                        Case 4
+                        Case RasterImageFormat.Tga
                             newextension = ".tga"
-                        Case 5
+                        Case RasterImageFormat.Cmp
                             newextension = ".cmp"
-                        Case 84
+                        Case RasterImageFormat.BmpRle
                             newextension = ".bmp"
-                        Case 91
+                        Case RasterImageFormat.WinIco
                             newextension = ".ico"
-                        Case 92
+                        Case RasterImageFormat.WinCur
                             newextension = ".cur"
-                        Case 95
+                        Case RasterImageFormat.TifPackbitsYcc
                             newextension = ".tif"
-                        Case 23
+                        Case RasterImageFormat.Jpeg422
                             newextension = ".jpg"
                         Case 71
                             newextension = ".tif"
@@ -454,11 +455,11 @@ Partial Public Class Form1
                             newextension = ".tif"
                         Case 179
                             newextension = ".cal"
-                        Case 108
+                        Case RasterImageFormat.Cut
                             newextension = ".cut"
                         Case 78
                             newextension = ".bmp"
-                        Case 121
+                        Case RasterImageFormat.LaserData
                             newextension = ".tif"
                         ' Codes not listed leave newextension empty, so output names keep the
                         ' source extension.
@@ -528,29 +529,29 @@ Partial Public Class Form1
                     Case 0
                         selectedformatcode = 0
                     Case 1
-                        selectedformatcode = 29
+                        selectedformatcode = RasterImageFormat.CcittGroup4
                     Case 2
-                        selectedformatcode = 27
+                        selectedformatcode = RasterImageFormat.CcittGroup31Dim
                     Case 3
-                        selectedformatcode = 17
+                        selectedformatcode = RasterImageFormat.TifLzw
                     Case 4
-                        selectedformatcode = 11
+                        selectedformatcode = RasterImageFormat.TifJpeg
                     Case 5
-                        selectedformatcode = 87
+                        selectedformatcode = RasterImageFormat.TifPackBits
                     Case 6
-                        selectedformatcode = 3
+                        selectedformatcode = RasterImageFormat.Tif
                     Case Else
                         'not applicable (no tiff option chosen)
                 End Select
 
             Case ".gif"
-                selectedformatcode = 2
+                selectedformatcode = RasterImageFormat.Gif
             Case ".png"
-                selectedformatcode = 75
+                selectedformatcode = RasterImageFormat.Png
             Case ".bmp"
-                selectedformatcode = 6
+                selectedformatcode = RasterImageFormat.Bmp
             Case ".jpg", ".jpeg"
-                selectedformatcode = 10
+                selectedformatcode = RasterImageFormat.Jpeg
         End Select
     End Sub
 
@@ -582,19 +583,19 @@ Partial Public Class Form1
                 Case 0
                     selectedformatcode = 0
                 Case 1
-                    selectedformatcode = 29
+                    selectedformatcode = RasterImageFormat.CcittGroup4
                 Case 2
-                    selectedformatcode = 27
+                    selectedformatcode = RasterImageFormat.CcittGroup31Dim
                 Case 3
-                    selectedformatcode = 17
+                    selectedformatcode = RasterImageFormat.TifLzw
                 Case 4
-                    selectedformatcode = 11
+                    selectedformatcode = RasterImageFormat.TifJpeg
                     ComboBoxJPEGQ.Enabled = True
                     LabelJPEGQ.Enabled = True
                 Case 5
-                    selectedformatcode = 87
+                    selectedformatcode = RasterImageFormat.TifPackBits
                 Case 6
-                    selectedformatcode = 3
+                    selectedformatcode = RasterImageFormat.Tif
                 Case Else
                     'not applicable (no tiff option chosen)
             End Select
@@ -695,16 +696,16 @@ Partial Public Class Form1
         If ComboBoxGraphicsFormat.SelectedIndex < 1 Then setformats(1)
         singlepagecodes(0) = 0
         singlepagecodes(1) = 1
-        singlepagecodes(2) = 3
-        singlepagecodes(3) = 11
-        singlepagecodes(4) = 17
-        singlepagecodes(5) = 22
-        singlepagecodes(6) = 24
-        singlepagecodes(7) = 25
-        singlepagecodes(8) = 27
-        singlepagecodes(9) = 28
-        singlepagecodes(10) = 29
-        singlepagecodes(11) = 87
+        singlepagecodes(2) = RasterImageFormat.Tif
+        singlepagecodes(3) = RasterImageFormat.TifJpeg
+        singlepagecodes(4) = RasterImageFormat.TifLzw
+        singlepagecodes(5) = RasterImageFormat.TifJpeg411
+        singlepagecodes(6) = RasterImageFormat.TifJpeg422
+        singlepagecodes(7) = RasterImageFormat.Ccitt
+        singlepagecodes(8) = RasterImageFormat.CcittGroup31Dim
+        singlepagecodes(9) = RasterImageFormat.CcittGroup32Dim
+        singlepagecodes(10) = RasterImageFormat.CcittGroup4
+        singlepagecodes(11) = RasterImageFormat.TifPackBits
         ' Array.BinarySearch only works on ascending data, so any new code added to
         ' singlepagecodes must keep the list sorted. A negative position means the code is not a
         ' TIFF code. Data preserving mode (-1) is never in the list.
