@@ -76,8 +76,8 @@ Partial Public Class Form1
                 image2.YResolution = dpi_y
                 dc = image2.CreateLeadDC
 
-                result = BitBlt(dc, 0, 0, h1.Width, h1.Height, dc1, 0, 0, &H660046)
-                result = StretchBlt(dc, 0, 0, W_org, H_org, dc1, 0, 0, h1.Width, h1.Height, &HCC0020)
+                result = BitBlt(dc, 0, 0, h1.Width, h1.Height, dc1, 0, 0, SRCINVERT)
+                result = StretchBlt(dc, 0, 0, W_org, H_org, dc1, 0, 0, h1.Width, h1.Height, SRCCOPY)
 
                 RasterImage.DeleteLeadDC(dc)
                 RasterImage.DeleteLeadDC(dc1)
@@ -204,8 +204,8 @@ Partial Public Class Form1
                     image2.YResolution = dpi_y_org
                     dc = image2.CreateLeadDC
 
-                    result = BitBlt(dc, 0, 0, h1.Width, h1.Height, dc, 0, 0, &HFF0062)
-                    result = StretchBlt(dc, Xpos_w, Ypos_h, W_neu, H_neu, dc1, 0, 0, h1.Width, h1.Height, &HCC0020)
+                    result = BitBlt(dc, 0, 0, h1.Width, h1.Height, dc, 0, 0, WHITENESS)
+                    result = StretchBlt(dc, Xpos_w, Ypos_h, W_neu, H_neu, dc1, 0, 0, h1.Width, h1.Height, SRCCOPY)
 
                     RasterImage.DeleteLeadDC(dc)
                     RasterImage.DeleteLeadDC(dc1)
@@ -263,8 +263,8 @@ Partial Public Class Form1
                     image2.YResolution = dpi_y_org
                     dc = image2.CreateLeadDC
 
-                    result = BitBlt(dc, 0, 0, h1.Width, h1.Height, dc1, 0, 0, &H660046)
-                    result = StretchBlt(dc, 0, 0, W_neu, H_neu, dc1, 0, 0, h1.Width, h1.Height, &HCC0020)
+                    result = BitBlt(dc, 0, 0, h1.Width, h1.Height, dc1, 0, 0, SRCINVERT)
+                    result = StretchBlt(dc, 0, 0, W_neu, H_neu, dc1, 0, 0, h1.Width, h1.Height, SRCCOPY)
 
                     RasterImage.DeleteLeadDC(dc)
                     RasterImage.DeleteLeadDC(dc1)
@@ -389,10 +389,10 @@ Partial Public Class Form1
             End Select
 
             'Set to White
-            result = BitBlt(dc, 0, 0, resizedBitmap.Width, resizedBitmap.Height, dc, 0, 0, &HFF0062)
+            result = BitBlt(dc, 0, 0, resizedBitmap.Width, resizedBitmap.Height, dc, 0, 0, WHITENESS)
 
             'Draw image to canvas
-            result = BitBlt(dc, Xpos_w, Ypos_h, resizedBitmap.Width, resizedBitmap.Height, dc2, 0, 0, &HCC0020)
+            result = BitBlt(dc, Xpos_w, Ypos_h, resizedBitmap.Width, resizedBitmap.Height, dc2, 0, 0, SRCCOPY)
 
             resizedBitmap.Dispose()
 
@@ -416,7 +416,7 @@ Partial Public Class Form1
 
             ' Writes the inverted pixels of the clone over image2 at the same size and depth; the
             ' clone serves as the read source.
-            result = BitBlt(dc, 0, 0, h1.Width, h1.Height, dc1, 0, 0, &H330008)
+            result = BitBlt(dc, 0, 0, h1.Width, h1.Height, dc1, 0, 0, NOTSRCCOPY)
 
             h1.Dispose()
 
@@ -472,16 +472,16 @@ Partial Public Class Form1
                 Dim dc3 As IntPtr = h3.CreateLeadDC
 
                 If bpp = 1 Then
-                    If conv_type(0) Or conv_type(1) Or conv_type(3) Or org = 17 Then
-                        result = BitBlt(dc, 0, 0, h3.Width, h3.Height, dc3, 0, 0, &HFF0062)
+                    If conv_type(0) Or conv_type(1) Or conv_type(3) Or org = RasterImageFormat.TifLzw Then
+                        result = BitBlt(dc, 0, 0, h3.Width, h3.Height, dc3, 0, 0, WHITENESS)
                     Else
-                        result = BitBlt(dc, 0, 0, h3.Width, h3.Height, dc3, 0, 0, &H660046)
+                        result = BitBlt(dc, 0, 0, h3.Width, h3.Height, dc3, 0, 0, SRCINVERT)
                     End If
                 Else
                     ' The canvas is whitened first so the strip the shift uncovers ends up white.
-                    result = BitBlt(dc, 0, 0, h3.Width, h3.Height, dc3, 0, 0, &HFF0062)
+                    result = BitBlt(dc, 0, 0, h3.Width, h3.Height, dc3, 0, 0, WHITENESS)
                 End If
-                result = BitBlt(dc, shiftHorizontal, shiftVertical, h3.Width, h3.Height, dc3, 0, 0, &HCC0020)
+                result = BitBlt(dc, shiftHorizontal, shiftVertical, h3.Width, h3.Height, dc3, 0, 0, SRCCOPY)
                 RasterImage.DeleteLeadDC(dc)
                 RasterImage.DeleteLeadDC(dc3)
 
@@ -506,8 +506,8 @@ Partial Public Class Form1
 
                 dc = image2.CreateLeadDC
 
-                result = BitBlt(dc, 0, 0, resizedBitmap.Width, resizedBitmap.Height, dc, 0, 0, &HFF0062)
-                result = BitBlt(dc, shiftHorizontal, shiftVertical, h2.Width, h2.Height, dc2, 0, 0, &HCC0020)
+                result = BitBlt(dc, 0, 0, resizedBitmap.Width, resizedBitmap.Height, dc, 0, 0, WHITENESS)
+                result = BitBlt(dc, shiftHorizontal, shiftVertical, h2.Width, h2.Height, dc2, 0, 0, SRCCOPY)
 
                 RasterImage.DeleteLeadDC(dc)
                 RasterImage.DeleteLeadDC(dc2)
@@ -604,8 +604,8 @@ Partial Public Class Form1
 
                 dc = image2.CreateLeadDC
 
-                result = BitBlt(dc, 0, 0, resizedBitmap1.Width, resizedBitmap1.Height, dc, 0, 0, &HFF0062)
-                result = BitBlt(dc, CInt((W_img - width) / 2), CInt((H_img - height) / 2), width, height, dc2, xpos, ypos, &HCC0020)
+                result = BitBlt(dc, 0, 0, resizedBitmap1.Width, resizedBitmap1.Height, dc, 0, 0, WHITENESS)
+                result = BitBlt(dc, CInt((W_img - width) / 2), CInt((H_img - height) / 2), width, height, dc2, xpos, ypos, SRCCOPY)
                 resizedBitmap1.Dispose()
                 resizedBitmap1 = Nothing
             Else
@@ -629,8 +629,8 @@ Partial Public Class Form1
 
                 dc = image2.CreateLeadDC
 
-                result = BitBlt(dc, 0, 0, h2.Width, h2.Height, dc2, 0, 0, &H660046)
-                result = BitBlt(dc, 0, 0, width, height, dc2, xpos, ypos, &HCC0020)
+                result = BitBlt(dc, 0, 0, h2.Width, h2.Height, dc2, 0, 0, SRCINVERT)
+                result = BitBlt(dc, 0, 0, width, height, dc2, xpos, ypos, SRCCOPY)
             End If
             RasterImage.DeleteLeadDC(dc)
             RasterImage.DeleteLeadDC(dc2)

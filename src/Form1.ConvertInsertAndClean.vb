@@ -273,7 +273,7 @@ Partial Public Class Form1
             Dim dc2 As IntPtr = image1.CreateLeadDC()
 
             'SRCCOPY
-            Dim code As Integer = StretchBlt(dc1, posx, posy, newinsertwidth, newinsertheight, dc2, 0, 0, insertbmp.Width, insertbmp.Height, &HCC0020)
+            Dim code As Integer = StretchBlt(dc1, posx, posy, newinsertwidth, newinsertheight, dc2, 0, 0, insertbmp.Width, insertbmp.Height, SRCCOPY)
 
             ' The DCs are deleted before image1 is disposed, since they draw on these images.
             RasterImage.DeleteLeadDC(dc1)
@@ -353,7 +353,7 @@ Partial Public Class Form1
             Dim dc2 As IntPtr = image1.CreateLeadDC()
 
             'SRCPAINT
-            Dim code As Integer = StretchBlt(dc1, posx, posy, newinsertwidth, newinsertheight, dc2, 0, 0, watermarkbmp.Width, watermarkbmp.Height, &HEE0086)
+            Dim code As Integer = StretchBlt(dc1, posx, posy, newinsertwidth, newinsertheight, dc2, 0, 0, watermarkbmp.Width, watermarkbmp.Height, SRCPAINT)
 
             RasterImage.DeleteLeadDC(dc1)
             RasterImage.DeleteLeadDC(dc2)
@@ -415,15 +415,15 @@ Partial Public Class Form1
                 ' the kept area is copied back from it.
                 If bits_pic = 1 And forma <> RasterImageFormat.TifLzw Then
                     'SRCINVERT
-                    result = BitBlt(dc, 0, 0, detectimg.Width, detectimg.Height, dc_detect, 0, 0, &H660046)
+                    result = BitBlt(dc, 0, 0, detectimg.Width, detectimg.Height, dc_detect, 0, 0, SRCINVERT)
                 Else
                     'WHITENESS
-                    result = BitBlt(dc, 0, 0, detectimg.Width, detectimg.Height, dc_detect, 0, 0, &HFF0062)
+                    result = BitBlt(dc, 0, 0, detectimg.Width, detectimg.Height, dc_detect, 0, 0, WHITENESS)
 
                 End If
 
                 'SRCCOPY
-                result = BitBlt(dc, leftpos, toppos, rightpos - leftpos, bottompos - toppos, dc_detect, leftpos, toppos, &HCC0020)
+                result = BitBlt(dc, leftpos, toppos, rightpos - leftpos, bottompos - toppos, dc_detect, leftpos, toppos, SRCCOPY)
 
                 RasterImage.DeleteLeadDC(dc)
                 RasterImage.DeleteLeadDC(dc_detect)
@@ -454,10 +454,10 @@ Partial Public Class Form1
 
 
                 'WHITENESS
-                result = BitBlt(dc, 0, 0, bmp2.Width, bmp2.Height, dc, 0, 0, &HFF0062)
+                result = BitBlt(dc, 0, 0, bmp2.Width, bmp2.Height, dc, 0, 0, WHITENESS)
 
                 'SRCCOPY
-                result = BitBlt(dc, leftpos, toppos, rightpos - leftpos, bottompos - toppos, dc_image_to_convert, leftpos, toppos, &HCC0020)
+                result = BitBlt(dc, leftpos, toppos, rightpos - leftpos, bottompos - toppos, dc_image_to_convert, leftpos, toppos, SRCCOPY)
 
                 RasterImage.DeleteLeadDC(dc)
                 RasterImage.DeleteLeadDC(dc_image_to_convert)
