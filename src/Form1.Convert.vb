@@ -410,7 +410,7 @@ Partial Public Class Form1
                     Else
                         If pagerange2present = True Then
                             ' convert only if page_no in pagesarray_options
-                            If Array.IndexOf(pagesarray_options, CInt(page_no) - 0) > -1 Then ' convert only if matches the range
+                            If Array.IndexOf(pagesarray_options, page_no) > -1 Then ' convert only if matches the range
                                 origext = convert_execute(outputfile, totalpage, page_no)
                             End If
                         End If

@@ -141,10 +141,8 @@ Partial Public Class Form1
             ' Each channel of ControlLight is scaled by 0.92 and rounded to an Integer. For
             ' example, a channel of 227 becomes 208.84, which rounds to 209.
             Dim light85R As Integer = lightcolor.R * 0.92
-            Dim lightcolor_lighter As Color = Color.FromKnownColor(KnownColor.ControlLight)
-            Dim light85G As Integer = lightcolor_lighter.G * 0.92
-            Dim lightcolor_lighter2 As Color = Color.FromKnownColor(KnownColor.ControlLight)
-            Dim light85B As Integer = lightcolor_lighter2.B * 0.92
+            Dim light85G As Integer = lightcolor.G * 0.92
+            Dim light85B As Integer = lightcolor.B * 0.92
             Dim light85 As Color = Color.FromArgb(light85R, light85G, light85B)
 
             Panel1.BackColor = SystemColors.ScrollBar

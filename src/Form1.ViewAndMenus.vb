@@ -534,15 +534,13 @@ Partial Public Class Form1
 
 #Region "View file pages"
     Private Sub ButtonPageNext_Click(sender As Object, e As EventArgs) Handles ButtonPageNext.Click
-        Dim bb As Boolean
         ' Relies on openview having disabled this button on the last page.
-        bb = openview(view_filename, view_currentpage + 1)
+        openview(view_filename, view_currentpage + 1)
     End Sub
 
     Private Sub ButtonPagePrevious_Click(sender As Object, e As EventArgs) Handles ButtonPagePrevious.Click
-        Dim bb As Boolean
         ' Relies on openview having disabled this button on the first page.
-        bb = openview(view_filename, view_currentpage - 1)
+        openview(view_filename, view_currentpage - 1)
     End Sub
 
     Private Sub ButtonPage_Click(sender As Object, e As EventArgs) Handles ButtonPage.Click
@@ -562,8 +560,7 @@ Partial Public Class Form1
             ' Val reads the leading number of the entry, and the 1-based entry is turned into the
             ' 0-based index that openview expects.
             ps = Val(f.TextBox1.Text.Trim)
-            Dim bb As Boolean
-            bb = openview(view_filename, ps - 1)
+            openview(view_filename, ps - 1)
         Catch ex As Exception
             MessageBox.Show("Invalid entry.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -584,8 +581,7 @@ Partial Public Class Form1
 
 #Region "View next page"
     Private Sub ToolStripMenuItemNextPage_Click(sender As Object, e As EventArgs)
-        Dim bb As Boolean
-        bb = openview(view_filename, view_currentpage + 1)
+        openview(view_filename, view_currentpage + 1)
     End Sub
 
     Private Sub OpenFilesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenFilesToolStripMenuItem.Click
@@ -593,8 +589,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub NextPageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NextPageToolStripMenuItem.Click
-        Dim bb As Boolean
-        bb = openview(view_filename, view_currentpage + 1)
+        openview(view_filename, view_currentpage + 1)
     End Sub
 #End Region
 
