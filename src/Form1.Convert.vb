@@ -460,8 +460,8 @@ Partial Public Class Form1
                 Else
                     bit = Math.Max(bits_sel, bits_min)
                 End If
-                ' CcittGroup31Dim and CcittGroup4 are given only 1-bit images. Deeper images go to TifLzw,
-                ' and TifJpeg is never saved below 24 bits.
+                ' CcittGroup31Dim and CcittGroup4 are given only 1-bit images. Deeper images go to
+                ' TifLzw, and TifJpeg is never saved below 24 bits.
                 If format = RasterImageFormat.CcittGroup31Dim Or format = RasterImageFormat.CcittGroup4 Then
                     If bit > 1 Then
                         format = RasterImageFormat.TifLzw
@@ -537,8 +537,8 @@ Partial Public Class Form1
                     End If
                 End If
 
-                ' Appending needs a format from the list. Any other format is swapped for CcittGroup4
-                ' (1-bit) or TifLzw.
+                ' Appending needs a format from the list. Any other format is swapped for
+                ' CcittGroup4 (1-bit) or TifLzw.
                 If pageMode = CodecsSavePageMode.Append Or meth = "combine" Then
                     selbitindex = Array.BinarySearch(array_single_options, format, CaseInsensitiveComparer.Default)
                     If selbitindex < 0 Then

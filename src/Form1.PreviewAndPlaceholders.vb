@@ -548,8 +548,8 @@ Partial Public Class Form1
 
     End Sub
     ''' <summary>
-    ''' Returns True only when the loaded image's OriginalFormat is in tiffformats. A load failure returns
-    ''' False.
+    ''' Returns True only when the loaded image's OriginalFormat is in tiffformats. A load failure
+    ''' returns False.
     ''' </summary>
     Public Function getfileinfo(ByVal filename As String) As Boolean
         Dim _image As RasterImage = Nothing
